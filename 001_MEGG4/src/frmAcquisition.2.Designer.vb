@@ -1,0 +1,52 @@
+Partial Class frmAcquisition
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents tspbtnStart As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tspbtnPause As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tspbtnStop As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tspbtnFirSet As System.Windows.Forms.ToolStripButton
+    Friend WithEvents 操作ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 开始ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 暂停ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 停止ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 窗口ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 参数设置ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 实时主频ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 帮助ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 关于迈达ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tspbtnMaindsp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tspbtnClose As System.Windows.Forms.ToolStripButton
+    Friend WithEvents 裁剪ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tspbtnSelect As System.Windows.Forms.ToolStripButton
+    Friend WithEvents 滤波ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 报告ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 保存ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 另存为ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 打印ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 打印浏览ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 数据导出ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 数据导出ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 图形导出ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 退出ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tspbtnFIR As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 连接设备ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 打开ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrintForm1 As Microsoft.VisualBasic.PowerPacks.Printing.PrintForm
+    Friend WithEvents tspbtnOpen As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TimeView As System.Windows.Forms.Timer
+    Friend WithEvents tspbtnPoint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TimeAcquisition As System.Windows.Forms.Timer
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents HScrollBar1 As System.Windows.Forms.HScrollBar
+    Friend WithEvents tsb1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents NumericX As System.Windows.Forms.NumericUpDown
+End Class
