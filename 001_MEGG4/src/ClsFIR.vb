@@ -179,7 +179,7 @@ Public Class clsFIR
     Public Function ConvertTo_oneSingle(ByVal Sdata As Single) As Single
         Dim LintSer As Single
         ' CLng rounds halves to even, so 3.14159 gives 3.1 and 2.25 gives 2.2.
-        LintSer = CSng(CLng(Sdata * 10) \ 1 / 10)
+        LintSer = CSng((CLng(Sdata * 10) \ 1) / 10)
         Return LintSer
     End Function
 

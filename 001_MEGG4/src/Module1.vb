@@ -116,7 +116,7 @@ Module Module1
     Public r_mainStatus As String
     Public r_fz As Single
     Public r_channels As Integer
-    Public r_channel_apm() As Integer = New Integer(3) {}
+    Public r_channel_apm() As Integer = channel_apm
     Public r_OutpatientNum As String
     Public r_filter_type As Integer
     Public r_filter_jie As Integer

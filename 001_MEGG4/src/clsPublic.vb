@@ -421,7 +421,7 @@ Public Class clsPublic
     ''' Takes every fz-th sample from Start_post, at most Length \ 10 + 1 of them, and passes them
     ''' to PSD_Welch with the 256-point window.
     ''' </summary>
-    Public Sub GetDspSignal(ByVal pSignal() As Single, ByVal Length As Single, ByRef ds() As Single, ByRef fs() As Single, ByRef Max_data As Single, ByRef Min_data As Single, ByRef Start_post As Single)
+    Public Sub GetDspSignal(ByVal pSignal() As Single, ByVal Length As Single, ByRef ds() As Single, ByRef fs() As Single, ByRef Max_data As Single, ByRef Min_data As Single, Optional ByRef Start_post As Single = 0)
         Dim ii As Integer
         Dim twindow(256) As Single
         clsMedFFT.Window_Welch(twindow, 256, 3)

@@ -295,7 +295,7 @@ Partial Public Class frmAcquisition
                     For i = k To i_end - 1
                         If bFilter Then
                             If bChannelSelectedSample(0) Then
-                                gg.DrawLine(pen_wave(1), l, (chan_h * 0.5 - (pSignal(0, i) * ampY(0))), (l + add_x), (chan_h * 0.5 - (pSignal(0, i + 1) * ampY(0))))
+                                gg.DrawLine(pen_wave(1), l, (chan_h * 0.5F - (pSignal(0, i) * ampY(0))), (l + add_x), (chan_h * 0.5F - (pSignal(0, i + 1) * ampY(0))))
 
                                 If pTag(0, i) = 3 Then
                                     '如果数据被标识为删除，则突出显示
@@ -303,7 +303,7 @@ Partial Public Class frmAcquisition
                                 End If
                             End If
                             If bChannelSelectedSample(1) Then
-                                gg.DrawLine(pen_wave(0), l, (chan_h * 1.5 - (pSignal(1, i) * ampY(0))), (l + add_x), (chan_h * 1.5 - (pSignal(1, i + 1) * ampY(0))))
+                                gg.DrawLine(pen_wave(0), l, (chan_h * 1.5F - (pSignal(1, i) * ampY(0))), (l + add_x), (chan_h * 1.5F - (pSignal(1, i + 1) * ampY(0))))
 
                                 If pTag(1, i) = 3 Then
                                     '如果数据被标识为删除，则突出显示
@@ -311,14 +311,14 @@ Partial Public Class frmAcquisition
                                 End If
                             End If
                             If bChannelSelectedSample(2) Then
-                                gg.DrawLine(pen_wave(3), l, (chan_h * 2.5 - (pSignal(2, i) * ampY(0))), (l + add_x), (chan_h * 2.5 - (pSignal(2, i + 1) * ampY(0))))
+                                gg.DrawLine(pen_wave(3), l, (chan_h * 2.5F - (pSignal(2, i) * ampY(0))), (l + add_x), (chan_h * 2.5F - (pSignal(2, i + 1) * ampY(0))))
                                 If pTag(2, i) = 3 Then
                                     '如果数据被标识为删除，则突出显示
                                     gg.DrawEllipse(Pens.DarkBlue, New Rectangle(l - 2, chan_h * 2.5 - (pSignal(2, i) * ampY(0)) - 2, 4, 4))
                                 End If
                             End If
                             If bChannelSelectedSample(3) Then
-                                gg.DrawLine(pen_wave(2), l, (chan_h * 3.5 - (pSignal(3, i) * ampY(0))), (l + add_x), (chan_h * 3.5 - (pSignal(3, i + 1) * ampY(0))))
+                                gg.DrawLine(pen_wave(2), l, (chan_h * 3.5F - (pSignal(3, i) * ampY(0))), (l + add_x), (chan_h * 3.5F - (pSignal(3, i + 1) * ampY(0))))
 
                                 If pTag(3, i) = 3 Then
                                     '如果数据被标识为删除，则突出显示
@@ -330,16 +330,16 @@ Partial Public Class frmAcquisition
 
 
                             If bChannelSelectedSample(0) Then
-                                gg.DrawLine(pen_wave(0), l, (chan_h * 0.5 - (r_DisplayData(0, i) * ampY(0))), (l + add_x), (chan_h * 0.5 - (r_DisplayData(0, i + 1) * ampY(0))))
+                                gg.DrawLine(pen_wave(0), l, (chan_h * 0.5F - (r_DisplayData(0, i) * ampY(0))), (l + add_x), (chan_h * 0.5F - (r_DisplayData(0, i + 1) * ampY(0))))
                             End If
                             If bChannelSelectedSample(1) Then
-                                gg.DrawLine(pen_wave(1), l, (chan_h * 1.5 - (r_DisplayData(1, i) * ampY(0))), (l + add_x), (chan_h * 1.5 - (r_DisplayData(1, i + 1) * ampY(0))))
+                                gg.DrawLine(pen_wave(1), l, (chan_h * 1.5F - (r_DisplayData(1, i) * ampY(0))), (l + add_x), (chan_h * 1.5F - (r_DisplayData(1, i + 1) * ampY(0))))
                             End If
                             If bChannelSelectedSample(2) Then
-                                gg.DrawLine(pen_wave(2), l, (chan_h * 2.5 - (r_DisplayData(2, i) * ampY(0))), (l + add_x), (chan_h * 2.5 - (r_DisplayData(2, i + 1) * ampY(0))))
+                                gg.DrawLine(pen_wave(2), l, (chan_h * 2.5F - (r_DisplayData(2, i) * ampY(0))), (l + add_x), (chan_h * 2.5F - (r_DisplayData(2, i + 1) * ampY(0))))
                             End If
                             If bChannelSelectedSample(3) Then
-                                gg.DrawLine(pen_wave(3), l, (chan_h * 3.5 - (r_DisplayData(3, i) * ampY(0))), (l + add_x), (chan_h * 3.5 - (r_DisplayData(3, i + 1) * ampY(0))))
+                                gg.DrawLine(pen_wave(3), l, (chan_h * 3.5F - (r_DisplayData(3, i) * ampY(0))), (l + add_x), (chan_h * 3.5F - (r_DisplayData(3, i + 1) * ampY(0))))
                             End If
                         End If
 

@@ -281,7 +281,7 @@ Public Class frmFFTRun
                 For i = 0 To M - 1
                     ' \ rounds to a whole number first, so this keeps i / M to three decimals.
                     ' Example: 512 / 1025 gives 0.5.
-                    f(i) = (i / M * 1000) \ 1 / 1000
+                    f(i) = ((i / M * 1000) \ 1) / 1000
                 Next i
                 For j = 0 To 3
                     gg.DrawString("CPM=" & max_CPM(j).ToString, New Font("宋体", 10, FontStyle.Regular), Brushes.Black, 50, j * chan_h + 50)
@@ -325,7 +325,7 @@ Public Class frmFFTRun
             AxCqmDsp1.d_psdPeriod(Temp_All, Temp_All.Length, ps, M, 4)
             ReDim t(M - 1)
             For i = 0 To M - 1
-                t(i) = (i / M * 1000) \ 1 / 1000
+                t(i) = ((i / M * 1000) \ 1) / 1000
             Next i
             max_cpm = 0
 

@@ -139,8 +139,8 @@ Public Class frmHardwareDiagnose
             For i As Integer = 0 To 3                               '循环采集四个频率下的标准差数据          
                 If channels_select(i) = True Then
                     '计算频率差值和差值百分比
-                    DiscrepancyValue(i) = ((CountFrequency(i) - StandardFreq) * 1000) \ 1 / 1000
-                    AmpValidity(i) = ((DiscrepancyValue(i) / StandardFreq) * 1000) \ 1 / 10
+                    DiscrepancyValue(i) = (((CountFrequency(i) - StandardFreq) * 1000) \ 1) / 1000
+                    AmpValidity(i) = (((DiscrepancyValue(i) / StandardFreq) * 1000) \ 1) / 10
                     '求平均幅值
                     instclspublic = New clsPublic
                     Select Case i
@@ -162,22 +162,22 @@ Public Class frmHardwareDiagnose
                         TBAmplitude1.Text = Math.Round(average(i), 2).ToString("0.00")
                         ' 300 is the reference amplitude, the same value written to the report
                         ' header cell.
-                        AmplitudeValidity(i) = Math.Round(((average(i) - 300) / 300 * 1000) \ 1 / 10, 2).ToString("0.00")
+                        AmplitudeValidity(i) = Math.Round((((average(i) - 300) / 300 * 1000) \ 1) / 10, 2).ToString("0.00")
                         TBAmplitudeValidity1.Text = AmplitudeValidity(i).ToString
                     ElseIf i = 1 Then
                         tbDiscrepancyValue2.Text = Math.Round(AmpValidity(i), 2).ToString("0.00")
                         TBAmplitude2.Text = Math.Round(average(i), 2).ToString("0.00")
-                        AmplitudeValidity(i) = Math.Round(((average(i) - 300) / 300 * 1000) \ 1 / 10, 2).ToString("0.00")
+                        AmplitudeValidity(i) = Math.Round((((average(i) - 300) / 300 * 1000) \ 1) / 10, 2).ToString("0.00")
                         TBAmplitudeValidity2.Text = AmplitudeValidity(i).ToString
                     ElseIf i = 2 Then
                         tbDiscrepancyValue3.Text = Math.Round(AmpValidity(i), 2).ToString("0.00")
                         TBAmplitude3.Text = Math.Round(average(i), 2).ToString("0.00")
-                        AmplitudeValidity(i) = Math.Round(((average(i) - 300) / 300 * 1000) \ 1 / 10, 2).ToString("0.00")
+                        AmplitudeValidity(i) = Math.Round((((average(i) - 300) / 300 * 1000) \ 1) / 10, 2).ToString("0.00")
                         TBAmplitudeValidity3.Text = AmplitudeValidity(i).ToString
                     Else
                         tbDiscrepancyValue4.Text = Math.Round(AmpValidity(i), 2).ToString("0.00")
                         TBAmplitude4.Text = Math.Round(average(i), 2).ToString("0.00")
-                        AmplitudeValidity(i) = Math.Round(((average(i) - 300) / 300 * 1000) \ 1 / 10, 2).ToString("0.00")
+                        AmplitudeValidity(i) = Math.Round((((average(i) - 300) / 300 * 1000) \ 1) / 10, 2).ToString("0.00")
                         TBAmplitudeValidity4.Text = AmplitudeValidity(i).ToString
                     End If
                     '生成相应通道数据

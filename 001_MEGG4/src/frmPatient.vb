@@ -209,7 +209,7 @@ Public Class frmPatient
                     ' The ID is the two-digit year, the two-digit month, then the patient row
                     ' count plus one padded to six digits. For example, month 3 with 41 rows gives
                     ' the year digits followed by "03000042".
-                    txtID.Text = CurD.Year.ToString().Substring(2, 2) & Format(CurD.Month, "00") & Format(dt(0)(0) + 1, "000000")
+                    txtID.Text = CurD.Year.ToString().Substring(2, 2) & Format(CurD.Month, "00") & Format(dt.Rows(0)(0) + 1, "000000")
                 End If
                 chkBaby.Checked = True
 

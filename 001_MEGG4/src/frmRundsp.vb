@@ -1378,23 +1378,23 @@ Public Class frmRundsp
                 ' CLng rounds to a whole count of hundredths and the division gives two decimals:
                 ' 3.147 becomes 314.7, then 315, then 3.15. CLng sends exact halves to the even
                 ' count, and the \ 1 leaves the value unchanged.
-                BeforeEat_ds(0) = CLng(BeforeEat_ds(0) * 100) \ 1 / 100
-                BeforeEat_cpm(0) = CLng(BeforeEat_cpm(0) * 100) \ 1 / 100
+                BeforeEat_ds(0) = (CLng(BeforeEat_ds(0) * 100) \ 1) / 100
+                BeforeEat_cpm(0) = (CLng(BeforeEat_cpm(0) * 100) \ 1) / 100
             End If
 
             If AnalyseChannel(1) And btmpdisplay(1) And averages(1) > iAverageMin Then
-                BeforeEat_ds(1) = CLng(BeforeEat_ds(1) * 100) \ 1 / 100
-                BeforeEat_cpm(1) = CLng(BeforeEat_cpm(1) * 100) \ 1 / 100
+                BeforeEat_ds(1) = (CLng(BeforeEat_ds(1) * 100) \ 1) / 100
+                BeforeEat_cpm(1) = (CLng(BeforeEat_cpm(1) * 100) \ 1) / 100
             End If
 
             If AnalyseChannel(2) And btmpdisplay(2) And averages(2) > iAverageMin Then
-                BeforeEat_ds(2) = CLng(BeforeEat_ds(2) * 100) \ 1 / 100
-                BeforeEat_cpm(2) = CLng(BeforeEat_cpm(2) * 100) \ 1 / 100
+                BeforeEat_ds(2) = (CLng(BeforeEat_ds(2) * 100) \ 1) / 100
+                BeforeEat_cpm(2) = (CLng(BeforeEat_cpm(2) * 100) \ 1) / 100
             End If
 
             If AnalyseChannel(3) And btmpdisplay(3) And averages(3) > iAverageMin Then
-                BeforeEat_ds(3) = CLng(BeforeEat_ds(3) * 100) \ 1 / 100
-                BeforeEat_cpm(3) = CLng(BeforeEat_cpm(3) * 100) \ 1 / 100
+                BeforeEat_ds(3) = (CLng(BeforeEat_ds(3) * 100) \ 1) / 100
+                BeforeEat_cpm(3) = (CLng(BeforeEat_cpm(3) * 100) \ 1) / 100
             End If
 
 
@@ -1442,23 +1442,23 @@ Public Class frmRundsp
             End If
 
             If AnalyseChannel(0) And btmpdisplay(0) And averages(0) > iAverageMin Then
-                AfterEat_ds(0) = CLng(AfterEat_ds(0) * 100) \ 1 / 100
-                AfterEat_cpm(0) = CLng(AfterEat_cpm(0) * 100) \ 1 / 100
+                AfterEat_ds(0) = (CLng(AfterEat_ds(0) * 100) \ 1) / 100
+                AfterEat_cpm(0) = (CLng(AfterEat_cpm(0) * 100) \ 1) / 100
             End If
 
             If AnalyseChannel(1) And btmpdisplay(1) And averages(1) > iAverageMin Then
-                AfterEat_ds(1) = CLng(AfterEat_ds(1) * 100) \ 1 / 100
-                AfterEat_cpm(1) = CLng(AfterEat_cpm(1) * 100) \ 1 / 100
+                AfterEat_ds(1) = (CLng(AfterEat_ds(1) * 100) \ 1) / 100
+                AfterEat_cpm(1) = (CLng(AfterEat_cpm(1) * 100) \ 1) / 100
             End If
 
             If AnalyseChannel(2) And btmpdisplay(2) And averages(2) > iAverageMin Then
-                AfterEat_ds(2) = CLng(AfterEat_ds(2) * 100) \ 1 / 100
-                AfterEat_cpm(2) = CLng(AfterEat_cpm(2) * 100) \ 1 / 100
+                AfterEat_ds(2) = (CLng(AfterEat_ds(2) * 100) \ 1) / 100
+                AfterEat_cpm(2) = (CLng(AfterEat_cpm(2) * 100) \ 1) / 100
             End If
 
             If AnalyseChannel(3) And btmpdisplay(3) And averages(3) > iAverageMin Then
-                AfterEat_ds(3) = CLng(AfterEat_ds(3) * 100) \ 1 / 100
-                AfterEat_cpm(3) = CLng(AfterEat_cpm(3) * 100) \ 1 / 100
+                AfterEat_ds(3) = (CLng(AfterEat_ds(3) * 100) \ 1) / 100
+                AfterEat_cpm(3) = (CLng(AfterEat_cpm(3) * 100) \ 1) / 100
             End If
 
         End If

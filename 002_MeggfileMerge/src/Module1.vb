@@ -64,7 +64,7 @@ Module Module1
     Public pSignal2() As Single '通道数据
     Public pSignal3() As Single '通道数据
     Public pSignal4() As Single '通道数据
-    Public channel_apm(3) As Integer
+    Public channel_apm() As Integer = r_channel_apm
     Public sum(3) As Integer
 
     ''' <summary>
