@@ -216,8 +216,7 @@ Partial Public Class frmAcquisition
                 ' Two connection attempts, 20 ms apart. On success the device is reset and
                 ' read/write timeouts are set to 50 ms; polling starts on the next call.
                 For i As Integer = 0 To 1
-                    ftStatus = Linkdevice_FT245R()
-                    If ftStatus = FT_STATUS.FT_OK Then
+                    If Linkdevice_FT245R() = True Then
                         Call FT_ResetDevice(FT_Handle)
                         Call FT_SetTimeouts(FT_Handle, 50, 50)
 
