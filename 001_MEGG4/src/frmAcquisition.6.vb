@@ -304,7 +304,7 @@ Partial Public Class frmAcquisition
             End If
         End If
 
-        Dim emd As New OleDb.OleDbCommand
+        Dim emd As New OleDbCommand
 
         emd.Connection = oleDbConnection1
 
@@ -315,9 +315,9 @@ Partial Public Class frmAcquisition
         emd.CommandText = "insert into SignalPic (操作编号,波形图片) values (@id,@img1)"
 
         ' A Nothing option_ID is sent as an empty string.
-        emd.Parameters.Add("@id", OleDb.OleDbType.VarWChar).Value = If(option_ID, "")
+        emd.Parameters.Add("@id", OleDbType.VarWChar).Value = If(option_ID, "")
 
-        emd.Parameters.Add("@img1", OleDb.OleDbType.Binary).Value = pic
+        emd.Parameters.Add("@img1", OleDbType.Binary).Value = pic
 
         emd.ExecuteNonQuery()
 

@@ -17,7 +17,7 @@ Public Class frmDataBaseManage
             myds = New DataSet
             myds.Clear()  '初始化数据集
             ' MSysObjects is the Access catalog; Type=1 with Flags=0 yields the user tables.
-            oleDbAdp = New OleDb.OleDbDataAdapter(strsql, oleDbConnection1)
+            oleDbAdp = New OleDbDataAdapter(strsql, oleDbConnection1)
             oleDbAdp.Fill(myds, "MSysObjects")
             dgTable.DataSource = myds.Tables(0)
         Catch ex As Exception
@@ -38,7 +38,7 @@ Public Class frmDataBaseManage
                 Try
                     myds = New DataSet
                     myds.Clear()  '初始化数据集
-                    oleDbAdp = New OleDb.OleDbDataAdapter(strsql, oleDbConnection1)
+                    oleDbAdp = New OleDbDataAdapter(strsql, oleDbConnection1)
                     oleDbAdp.Fill(myds, tb_name)
                     dgRecord.DataSource = myds.Tables(0)
                 Catch ex As Exception
@@ -78,7 +78,7 @@ Public Class frmDataBaseManage
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim intAffected As Integer
-        Dim dg As OleDb.OleDbDataAdapter
+        Dim dg As OleDbDataAdapter
         Dim ds As DataSet
         Dim dtc As DataColumn
         Dim j As Integer
@@ -88,7 +88,7 @@ Public Class frmDataBaseManage
                 ' The index is captured before the reload, since iniDataGridView rebinds the grid.
                 Cur_row = dgRecord.CurrentCell.RowIndex
                 strsql = "Select   *   from    " & tb_name
-                dg = New OleDb.OleDbDataAdapter(strsql, oleDbConnection1)
+                dg = New OleDbDataAdapter(strsql, oleDbConnection1)
                 ds = New DataSet
                 dg.FillSchema(ds, SchemaType.Mapped)
                 '定位主键分析用dataset的主键
@@ -173,7 +173,7 @@ Public Class frmDataBaseManage
         Try
             ds = New DataSet
             ds.Clear()  '初始化数据集
-            oleDbAdp = New OleDb.OleDbDataAdapter(strsql, oleDbConnection1)
+            oleDbAdp = New OleDbDataAdapter(strsql, oleDbConnection1)
             oleDbAdp.Fill(ds, table_name)
         Catch ex As Exception
             MessageBox.Show(ex.Message, "iniDataGridView_Error", MessageBoxButtons.OK, MessageBoxIcon.Error)

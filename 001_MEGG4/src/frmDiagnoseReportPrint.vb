@@ -16,12 +16,12 @@ Public Class frmDiagnoseReportPrint
     Private Function GetDataSet(ByVal strSql As String, ByVal name As String, ByVal keyValue As String) As DataSet
         ' Each call opens its own connection, and the Finally block closes it whether the fill
         ' succeeds or fails.
-        Dim objConn As New OleDb.OleDbConnection(strConnAccess)
+        Dim objConn As New OleDbConnection(strConnAccess)
         Dim ds As New DataSet
         Try
             objConn.Open()
-            Dim da As New OleDb.OleDbDataAdapter
-            da = New OleDb.OleDbDataAdapter(strSql, objConn)
+            Dim da As New OleDbDataAdapter
+            da = New OleDbDataAdapter(strSql, objConn)
             ' OleDb binds parameters by position, so this value fills the single ? in the query; a
             ' Nothing key is sent as an empty string.
             da.SelectCommand.Parameters.AddWithValue("?", If(keyValue, ""))

@@ -21,7 +21,7 @@ Public Class frmPatient
 
             Dim innerds As New DataSet
             ' Only persons whose 职务 is 医师 are offered as requesting doctor, after a blank entry.
-            Dim inneroleDbAdp As New System.Data.OleDb.OleDbDataAdapter("select 医生姓名 from person where 职务='医师'", oleDbConnection1)
+            Dim inneroleDbAdp As New OleDbDataAdapter("select 医生姓名 from person where 职务='医师'", oleDbConnection1)
             inneroleDbAdp.Fill(innerds, "person")
 
             txtApplyDoctor.Items.Clear()
@@ -75,13 +75,13 @@ Public Class frmPatient
 
         CreateDepartmentTable()
 
-        Dim inneroleDbAdp As System.Data.OleDb.OleDbDataAdapter
+        Dim inneroleDbAdp As OleDbDataAdapter
         Dim innerds As DataSet
 
         innerds = New DataSet
         ' One query feeds both lists. Each flag decides which list a department joins, and a
         ' department may be in both.
-        inneroleDbAdp = New System.Data.OleDb.OleDbDataAdapter("select 科室名称,是否申请科室,是否执行科室 from Department order by 科室编号 desc", oleDbConnection1)
+        inneroleDbAdp = New OleDbDataAdapter("select 科室名称,是否申请科室,是否执行科室 from Department order by 科室编号 desc", oleDbConnection1)
         inneroleDbAdp.Fill(innerds, "Department")
 
         Dim dt As DataTable
@@ -199,7 +199,7 @@ Public Class frmPatient
 
                 ds = New DataSet
                 ds.Clear()
-                oleDbAdp = New System.Data.OleDb.OleDbDataAdapter(sqlstr, oleDbConnection1)
+                oleDbAdp = New OleDbDataAdapter(sqlstr, oleDbConnection1)
                 oleDbAdp.Fill(ds, "patient")
 
                 Dim dt As DataTable
@@ -694,7 +694,7 @@ Public Class frmPatient
             Dim CurDate2 As DateTime = frmExport.date2
 
             Try
-                Dim oleDbAdp As System.Data.OleDb.OleDbDataAdapter
+                Dim oleDbAdp As OleDbDataAdapter
 
                 Dim ds As DataSet
                 ds = New DataSet

@@ -205,12 +205,12 @@ Partial Public Class frmRundspReport
     ''' either way.
     ''' </summary>
     Private Function GetDataSet(ByVal strSql As String, ByVal name As String, ByVal ParamArray values() As Object) As System.Data.DataSet
-        Dim conn As New System.Data.OleDb.OleDbConnection(strConnAccess)
+        Dim conn As New OleDbConnection(strConnAccess)
         Dim ds As New DataSet()
         Try
             conn.Open()
-            Dim dt As New OleDb.OleDbDataAdapter
-            dt = New OleDb.OleDbDataAdapter(strSql, conn)
+            Dim dt As New OleDbDataAdapter
+            dt = New OleDbDataAdapter(strSql, conn)
             For Each value As Object In values
                 dt.SelectCommand.Parameters.AddWithValue("?", value)
             Next
