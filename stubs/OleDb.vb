@@ -42,11 +42,10 @@ End Class
 
 Public Class OleDbConnection
     Friend Sqlite As SqliteConnection
-
-    Public Property ConnectionString As String
+    Private ReadOnly _connectionString As String
 
     Public Sub New(ByVal connectionString As String)
-        Me.ConnectionString = connectionString
+        _connectionString = connectionString
     End Sub
 
     Public ReadOnly Property State As ConnectionState
@@ -69,22 +68,15 @@ Public Class OleDbConnection
             Throw New OleDbException("Could not find file '" & file & "'.", Nothing)
         End If
         Sqlite = New SqliteConnection("Data Source=" & file)
-        Try
-            OleDbException.Wrap(Function()
-                                    Sqlite.Open()
-                                    If create Then
-                                        Using cmd As New SqliteCommand(IO.File.ReadAllText(schema), Sqlite)
-                                            cmd.ExecuteNonQuery()
-                                        End Using
-                                    End If
-                                    Return True
-                                End Function)
-        Catch
-            ' A half-made database is not left behind for the next start to find.
-            Sqlite.Close()
-            If create Then IO.File.Delete(file)
-            Throw
-        End Try
+        OleDbException.Wrap(Function()
+                                Sqlite.Open()
+                                If create Then
+                                    Using cmd As New SqliteCommand(IO.File.ReadAllText(schema), Sqlite)
+                                        cmd.ExecuteNonQuery()
+                                    End Using
+                                End If
+                                Return True
+                            End Function)
     End Sub
 
     Public Sub Close()
@@ -92,7 +84,7 @@ Public Class OleDbConnection
     End Sub
 
     Private Function DataSource() As String
-        For Each part As String In ConnectionString.Split(";"c)
+        For Each part As String In _connectionString.Split(";"c)
             Dim i As Integer = part.IndexOf("="c)
             If i > 0 AndAlso part.Substring(0, i).Trim().Equals("Data Source", StringComparison.OrdinalIgnoreCase) Then
                 Return part.Substring(i + 1).Trim().Replace("\", "/")
@@ -103,7 +95,7 @@ Public Class OleDbConnection
 End Class
 
 Public Class OleDbParameter
-    Public Property ParameterName As String
+    Friend ReadOnly ParameterName As String
     Public Property Value As Object
 
     Friend Sub New(ByVal name As String, ByVal value As Object)
