@@ -40,7 +40,7 @@ Public Class CachedCRDataAnalyseReport_guangdong
     End Property
 
     Public Overridable Function CreateReport() As CrystalDecisions.CrystalReports.Engine.ReportDocument Implements CrystalDecisions.ReportSource.ICachedReport.CreateReport
-        Dim rd As CRDataAnalyseReport_guangdong = New CRDataAnalyseReport_guangdong()
+        Dim rd As CRDataAnalyseReport_dordeVik = New CRDataAnalyseReport_dordeVik()
         ' The new report gets this wrapper's Site, so both sit in the same container.
         rd.Site = Me.Site
         Return rd
