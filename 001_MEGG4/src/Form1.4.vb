@@ -145,6 +145,11 @@ Partial Public Class Form1
         frmL.Show()
     End Sub
 
+    Private Sub 系统设置ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 系统设置ToolStripMenuItem.Click
+        instfrmSysSetup = New frmSysSetup
+        instfrmSysSetup.ShowDialog()
+    End Sub
+
     Private Sub 系统硬件诊断ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 系统硬件诊断ToolStripMenuItem.Click
         initfrmHardwareDiagnose = New frmHardwareDiagnose
         initfrmHardwareDiagnose.Show()

@@ -2075,7 +2075,7 @@ Public Class clsPublic
     Public Sub ReadTJPNUMBER_TEXT(ByRef PNUMBER() As String)
 
         Try
-            Dim sPath As String = Application.StartupPath & "\Medini\TJPNUMBER.txt"
+            Dim sPath As String = Application.StartupPath & "\MedIni\TJPNUMBER.txt"
             If File.Exists(sPath) Then
                 Dim br As StreamReader
                 Dim i As Integer
@@ -2634,7 +2634,7 @@ Public Class clsPublic
     Public Function PatientFieldSetRead() As List(Of patientFieldSet)
         Dim returnList As New List(Of patientFieldSet)
         Try
-            Dim sFile As String = Application.StartupPath & "\Medini\PatientFieldSet"
+            Dim sFile As String = Application.StartupPath & "\MedIni\PatientFieldSet"
             Dim pFieldSet As New patientFieldSet
             If File.Exists(sFile) Then
                 Dim br As StreamReader
@@ -2688,7 +2688,7 @@ Public Class clsPublic
     End Function
     Public Function PatientFieldSetWrite(ByVal list As List(Of patientFieldSet)) As Boolean
         Try
-            Dim sFile As String = Application.StartupPath & "\Medini\PatientFieldSet"
+            Dim sFile As String = Application.StartupPath & "\MedIni\PatientFieldSet"
             If File.Exists(sFile) Then
                 File.Delete(sFile)
 
@@ -2716,7 +2716,7 @@ Public Class clsPublic
     '写入报表自定义结果胃
     Public Function ReportResultStomachWrite(ByVal list As List(Of String)) As Boolean
         Try
-            Dim sFile As String = Application.StartupPath & "\Medini\ReportResultStomach"
+            Dim sFile As String = Application.StartupPath & "\MedIni\ReportResultStomach"
             If File.Exists(sFile) Then
                 File.Delete(sFile)
 
@@ -2745,7 +2745,7 @@ Public Class clsPublic
     Public Function ReportResultStomachRead() As List(Of String)
         Try
             Dim returnList As New List(Of String)
-            Dim sFile As String = Application.StartupPath & "\Medini\ReportResultStomach"
+            Dim sFile As String = Application.StartupPath & "\MedIni\ReportResultStomach"
             If File.Exists(sFile) Then
                 Dim br As StreamReader
                 br = File.OpenText(sFile)
@@ -2769,7 +2769,7 @@ Public Class clsPublic
     '写入报表自定义结果肠
     Public Function ReportResultIntestinesWrite(ByVal list As List(Of String)) As Boolean
         Try
-            Dim sFile As String = Application.StartupPath & "\Medini\ReportResultIntestines"
+            Dim sFile As String = Application.StartupPath & "\MedIni\ReportResultIntestines"
             If File.Exists(sFile) Then
                 File.Delete(sFile)
 
@@ -2803,9 +2803,9 @@ Public Class clsPublic
     Public Function ReportResultRead(ByVal s_type As String, ByVal s_eat As String) As String
         Dim szResult As String = ""
         Try
-            Dim sFile As String = Application.StartupPath & "\Medini\ReportResultIntestines"
+            Dim sFile As String = Application.StartupPath & "\MedIni\ReportResultIntestines"
             If s_type = "胃电" Then
-                sFile = Application.StartupPath & "\Medini\ReportResultStomach"
+                sFile = Application.StartupPath & "\MedIni\ReportResultStomach"
             End If
 
             If File.Exists(sFile) Then
@@ -2848,7 +2848,7 @@ Public Class clsPublic
     Public Function ReportResultIntestinesRead() As List(Of String)
         Try
             Dim returnList As New List(Of String)
-            Dim sFile As String = Application.StartupPath & "\Medini\ReportResultIntestines"
+            Dim sFile As String = Application.StartupPath & "\MedIni\ReportResultIntestines"
             If File.Exists(sFile) Then
                 Dim br As StreamReader
                 br = File.OpenText(sFile)
