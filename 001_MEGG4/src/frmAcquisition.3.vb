@@ -449,10 +449,9 @@ Partial Public Class frmAcquisition
 
                         End If
 
-                        ' l is a Single, so the cursor sample is found only when Read_Line.X
-                        ' equals a sample's x exactly. Otherwise line_readX keeps its earlier
-                        ' value.
-                        If (Read_Line.X = l And bReadLine) Then
+                        ' The cursor sample is the segment whose span l to l + add_x holds
+                        ' Read_Line.X (l is a Single, so an exact match is rare).
+                        If (Read_Line.X >= l And Read_Line.X < l + add_x And bReadLine) Then
                             line_readX = i + 1
                         End If
 

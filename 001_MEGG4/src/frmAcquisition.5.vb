@@ -292,6 +292,7 @@ Partial Public Class frmAcquisition
                     OpenExternalFile = instclsPublic.LOAD_FILE_DATA()
 
                     If OpenExternalFile = True Then
+                        SetViewMode()
                         ViewParameterSet()
                         ' When FIR_PSD_bool is True, the selected channels are filtered right
                         ' after loading.

@@ -46,3 +46,112 @@ Partial Public Class frmAcquisition
         g.DrawLine(Pens.Black, iWave_width - 50, 0, iWave_width - 50, frame_h)
     End Sub
 End Class
+
+Partial Public Class frmAcquisition
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Creates the pens, fonts, brush and drawing areas, then sets the form up for its mode: a
+    ''' recording handed over by the opener (bView_data, with the stream in View_dataPath) is read
+    ''' and shown as a stored recording; otherwise the form records (bSampling, or a hardware test).
+    ''' iOpenDataType 2 (File > Open of any .egg) is an outside file, as the 打开 button opens one.
+    ''' </summary>
+    Private Sub frmAcquisition_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        instclsPublic = New clsPublic
+        pen_wave(0) = New Pen(Color.Blue, 1)
+        pen_wave(1) = New Pen(Color.Green, 1)
+        pen_wave(2) = New Pen(Color.Magenta, 1)
+        pen_wave(3) = New Pen(Color.Brown, 1)
+        pen_line = New Pen(Color.Red, 1)
+        pen_dh = New Pen(Color.DarkGreen, 1)
+        pen_dh.DashStyle = Drawing2D.DashStyle.Dash
+        pen_b = New Pen(Color.LightGray, 1)
+        pen_b.DashStyle = Drawing2D.DashStyle.Dot
+        pen_circle = New Pen(Color.LightGray, 1)
+        pen_circle.DashStyle = Drawing2D.DashStyle.Dot
+        pen_chan = New Pen(Color.Gray, 1)
+        pen_zero = New Pen(Color.DarkGray, 1)
+        pen_zero.DashStyle = Drawing2D.DashStyle.Dash
+        font_kedu = New Font("宋体", 9)
+        font_realData = New Font("宋体", 9)
+        font_Chan = New Font("宋体", 10, FontStyle.Bold)
+        bSelectBrush = New SolidBrush(Color.FromArgb(60, Color.DodgerBlue))
+        PictureBox1_Resize(Nothing, Nothing)
+        frmAcquisition_Resize(Nothing, Nothing)
+        Panel2.Visible = DispFrePic
+
+        If bView_data = True Then
+            bViewRun = False
+            If instclsPublic.Readfile_data(View_dataPath) Then
+                If iOpenDataType = 2 Then
+                    OpenExternalFile = True
+                    option_ID = instclsPublic.MakeOptionID
+                End If
+                ShowStoredRecording()
+            End If
+        Else
+            bViewSigal = False
+            ButtonVisible(False)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' What an opened recording needs once Readfile_data has filled r_DisplayData: the view
+    ''' settings, the filtered signal when the settings ask for it, the view-only menus and
+    ''' buttons, play, and the status line.
+    ''' </summary>
+    Private Sub ShowStoredRecording()
+        Dim path As String = Application.StartupPath & "\Data\ReportBackcolor.bmp"
+        SetViewMode()
+        ViewParameterSet()
+        If FIR_PSD_bool = True Then
+            instclsFir = New clsFIR
+            For i As Integer = 0 To 3
+                If bChannelSelectedSample(i) Then instclsFir.GetFilterSingal(i)
+            Next
+        End If
+        If OpenExternalFile Then fLoaddataCreatePatientInfo()
+        ButtonVisible(True)
+        PatientInformation.Text = "| 病人编号：" & r_ID & "  病人姓名：" & r_name
+        EggFilePath.Text = "| 文件路径：" & OpenEggFilePath
+        If System.IO.File.Exists(path) Then
+            selected_pictb1 = System.IO.File.ReadAllBytes(path)
+            selected_pictb2 = selected_pictb1
+        End If
+        pict1_selected = False
+        pict2_selected = False
+        pict3_selected = False
+        pict4_selected = False
+        bFilter = False
+    End Sub
+
+    ''' <summary>Marks the form as showing a stored recording and offers play and save as.</summary>
+    Private Sub SetViewMode()
+        bViewSigal = True
+        BtPlay.Enabled = True
+        TBSpeed.Enabled = True
+        tspbtnSave.Visible = True
+        另存为ToolStripMenuItem.Visible = True
+        BtPlay.Image = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("MEGG_4.run.gif"))
+    End Sub
+
+    ''' <summary>The waveform bitmap follows the picture box; the channel rows are laid out again.</summary>
+    Private Sub PictureBox1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox1.Resize
+        If PictureBox1.Width <= 0 Or PictureBox1.Height <= 0 Then Exit Sub
+        iWave_width = PictureBox1.Width
+        iWave_high = PictureBox1.Height
+        rect = New Rectangle(0, 0, iWave_width, iWave_high)
+        bmp = New Bitmap(iWave_width, iWave_high)
+        instScaleZeroPos = False
+    End Sub
+
+    ''' <summary>The dominant-frequency bitmap follows its picture box, and a shown recording is redrawn.</summary>
+    Private Sub frmAcquisition_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+        If PictureBox2.Width <= 0 Or PictureBox2.Height <= 0 Then Exit Sub
+        psd_w = PictureBox2.Width
+        psd_h = PictureBox2.Height
+        rect_dsp = New Rectangle(0, 0, psd_w, psd_h)
+        gdsp_bmp = New Bitmap(psd_w, psd_h)
+        If bmp IsNot Nothing And font_kedu IsNot Nothing And Me.Visible Then drawpic()
+    End Sub
+End Class
