@@ -231,7 +231,7 @@ Partial Public Class Form1
         Dim ssCommandValue As String
 
         ssCommandValue = Microsoft.VisualBasic.Command()
-        If ssCommandValue <> "" Then
+        If ssCommandValue <> "" AndAlso File.Exists(ssCommandValue.Replace("""", "")) Then
             ' Quotes are stripped, so a quoted path with spaces becomes a plain file path.
             ssCommandValue = ssCommandValue.Replace("""", "")
             Dim View_datgaPath1 As System.IO.Stream
@@ -444,10 +444,11 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' With no rows, the patient globals and labels keep their previous values.
+    ''' With no rows, or no current row while the grid is bound again, the patient globals and
+    ''' labels keep their previous values.
     ''' </summary>
     Private Sub dgPatient_SelectionChanged()
-        If dgPatient.RowCount <= 0 Then Exit Sub
+        If dgPatient.RowCount <= 0 OrElse dgPatient.CurrentRow Is Nothing Then Exit Sub
         Dim i As Integer
         Dim nums As Integer
         i = -1
@@ -574,8 +575,8 @@ Partial Public Class Form1
         ' View_dataPath is cleared first, so a cancelled dialog or a missing folder leaves no
         ' earlier stream behind.
         View_dataPath = CType(myStream, Stream)
-        ' Without the Filedat folder under the startup path, the menu item does nothing.
-        If System.IO.Directory.Exists(System.Windows.Forms.Application.StartupPath + "\Filedat") = False Then Exit Sub
+        ' Without the FileDat folder under the startup path, the menu item does nothing.
+        If System.IO.Directory.Exists(System.Windows.Forms.Application.StartupPath + "\FileDat") = False Then Exit Sub
         openFileDialog1.InitialDirectory = System.Windows.Forms.Application.StartupPath + "\FileDat"
         openFileDialog1.Filter = "egg files (*.egg)|*.egg|All files (*.*)|*.*"
         ' Index 2 selects the "All files" entry, so non-egg files are listed by default.

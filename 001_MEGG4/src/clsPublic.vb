@@ -239,6 +239,7 @@ Public Class clsPublic
                     End If
                 Else
                     BeforeEatDataIndex = r_DisplayDataIndex
+                    AfterEatDataIndex = 0
                 End If
                 If r_DisplayDataIndex < 1200 Then
                     br.Close()
@@ -855,9 +856,7 @@ Public Class clsPublic
             Dim bl As Boolean
             Dim i, v, x As Integer
             Dim stName, s_version As String
-            ' OpenOrCreate does not truncate, so a shorter write leaves older bytes after the end.
-            ' Readfile_data stops after signal_type and never reaches them.
-            myStream = New FileStream(file_path, FileMode.OpenOrCreate)    'can write
+            myStream = New FileStream(file_path, FileMode.Create)    'can write
             If Not (myStream Is Nothing) Then
                 autobw = New BinaryWriter(myStream)
                 autobw.Write("Solmeno Inc EGEG-4(2010)")
@@ -930,7 +929,7 @@ Public Class clsPublic
             Dim bl As Boolean
             Dim i, j, x As Integer
             Dim stName As String
-            myStream = New FileStream(filename, FileMode.OpenOrCreate)    'can write	
+            myStream = New FileStream(filename, FileMode.Create)    'can write	
             If Not (myStream Is Nothing) Then
                 bw = New BinaryWriter(myStream)
                 bw.Write("Solmeno Inc EGEG-4(2010)")
@@ -958,7 +957,7 @@ Public Class clsPublic
                 ' position.
                 bl = True
                 bw.Write(bl)
-                bw.Write(p_IDNO)
+                bw.Write(If(r_IDNO, ""))
                 ' The sample count is rebuilt from the two meal counts, so both must be current
                 ' before saving. Example: 3000 before and 2000 after writes 5000 samples.
                 r_DisplayDataIndex = BeforeEatDataIndex + AfterEatDataIndex
@@ -1237,8 +1236,8 @@ Public Class clsPublic
     End Function
 
     ''' <summary>
-    ''' Returns the text after the last backslash, or the whole string when there is none. Example:
-    ''' "C:\FileDat\a.egg" gives "a.egg".
+    ''' Returns the text after the last backslash or slash (the file dialogs give slashes on Linux),
+    ''' or the whole string when there is none. Example: "C:\FileDat\a.egg" gives "a.egg".
     ''' </summary>
     Public Function GetEggFilePath(ByVal FilePath As String) As String
         Dim ii As Integer
@@ -1246,7 +1245,7 @@ Public Class clsPublic
         Dim temp As String = ""
         Dim strFullPath As String = ""
         For ii = 0 To (FilePath.Length - 1)
-            If FilePath.Chars(FilePath.Length - 1 - ii) <> "\" Then
+            If FilePath.Chars(FilePath.Length - 1 - ii) <> "\" And FilePath.Chars(FilePath.Length - 1 - ii) <> "/" Then
                 temp += FilePath.Chars(FilePath.Length - 1 - ii)
             Else
                 Exit For

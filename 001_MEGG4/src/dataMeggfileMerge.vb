@@ -93,8 +93,10 @@ Public Class dataMeggfileMerge
                     AfterEatDataIndex = br.ReadInt32
                     br.ReadInt32()
                 End If
-            Else
+            ElseIf type = "餐前" Then
                 BeforeEatDataIndex = r_DisplayDataIndex
+            Else
+                AfterEatDataIndex = r_DisplayDataIndex
             End If
 
             If r_DisplayDataIndex < 1200 Then

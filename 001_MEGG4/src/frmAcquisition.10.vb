@@ -239,7 +239,7 @@ Partial Public Class frmAcquisition
             ' OptionID is taken from the last path segment. If it contains a "-", only the
             ' part after the last "-" is kept, and then the last four characters (the
             ' extension) are cut. For example, "x-12345.egg" gives "12345".
-            Dim arrFilename() As String = Split(OpenEggFilePath, "\") '数据文件数组
+            Dim arrFilename() As String = Split(OpenEggFilePath.Replace("/", "\"), "\") '数据文件数组
             Dim filename As String = arrFilename(arrFilename.Length - 1) '文件名
             Dim iLen As Integer = 0 '索引
             Dim bFindTitle As Boolean = False
@@ -503,13 +503,13 @@ Partial Public Class frmAcquisition
                     MsgBox("不存在餐前数据，无法删除", MsgBoxStyle.Question)
                     Exit Sub
                 Else
-                    ' Removing pre-meal data moves the samples after index j to the front, and
+                    ' Removing pre-meal data moves the samples from index j to the front, and
                     ' the count becomes the post-meal length. With 3000 pre-meal samples out
-                    ' of 7000, samples 3001..6999 move to 0..3998.
+                    ' of 7000, samples 3000..6999 move to 0..3999.
                     j = BeforeEatDataIndex
                     BeforeEatDataIndex = 0
 
-                    For i = j + 1 To r_DisplayDataIndex - 1
+                    For i = j To r_DisplayDataIndex - 1
                         r_DisplayData(0, k) = r_DisplayData(0, i)
                         r_DisplayData(1, k) = r_DisplayData(1, i)
                         r_DisplayData(2, k) = r_DisplayData(2, i)

@@ -242,7 +242,7 @@ Partial Public Class frmAcquisition
             Dim newfilename As String
             ' The last element after splitting on "\" is the file name, so "C:\d\x.egg" is copied
             ' to TEMP\x.egg. A second file with the same name replaces it.
-            opeggfilepath = Split(OpenEggFilePath, "\")
+            opeggfilepath = Split(OpenEggFilePath.Replace("/", "\"), "\")
             If Not Directory.Exists(Application.StartupPath & "\FileDat\TEMP") Then
                 dirInfo = Directory.CreateDirectory(Application.StartupPath & "\FileDat\TEMP")
                 If dirInfo.Exists = False Then

@@ -223,8 +223,8 @@ Partial Public Class frmAcquisition
                 j += 1
             Next
 
-            ' DisplayDataIndex holds the last filled index, one less than the sample count.
-            DisplayDataIndex = j - 1
+            ' DisplayDataIndex holds the sample count, which the saver writes.
+            DisplayDataIndex = j
 
         End If
         ' The same 1200-sample, two-minute limit as for deleting. When no region is selected, the

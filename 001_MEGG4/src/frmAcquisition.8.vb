@@ -531,7 +531,7 @@ Partial Public Class frmAcquisition
                 For j = 0 To 3
                     If bChannelSelectedSample(j) = True Then
                         ' The CPM label sits 50 pixels into each selected channel's row.
-                        gg.DrawString("CPM=" + max_cpm(j).ToString, New Font("宋体", 10, FontStyle.Regular), Brushes.Black, 50, xcpm_i * chan_h + 50)
+                        gg.DrawString("CPM=" + max_cpm(j).ToString, font_Chan, Brushes.Black, 50, xcpm_i * chan_h + 50)
                         xcpm_i = xcpm_i + 1
 
                     End If

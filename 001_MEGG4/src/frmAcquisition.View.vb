@@ -74,7 +74,7 @@ Partial Public Class frmAcquisition
         pen_zero.DashStyle = Drawing2D.DashStyle.Dash
         font_kedu = New Font("宋体", 9)
         font_realData = New Font("宋体", 9)
-        font_Chan = New Font("宋体", 10, FontStyle.Bold)
+        font_Chan = New Font("宋体", 10, FontStyle.Regular)
         bSelectBrush = New SolidBrush(Color.FromArgb(60, Color.DodgerBlue))
         PictureBox1_Resize(Nothing, Nothing)
         frmAcquisition_Resize(Nothing, Nothing)
@@ -82,13 +82,17 @@ Partial Public Class frmAcquisition
 
         If bView_data = True Then
             bViewRun = False
-            If instclsPublic.Readfile_data(View_dataPath) Then
-                If iOpenDataType = 2 Then
-                    OpenExternalFile = True
-                    option_ID = instclsPublic.MakeOptionID
+            Try
+                If instclsPublic.Readfile_data(View_dataPath) Then
+                    If iOpenDataType = 2 Then
+                        OpenExternalFile = True
+                        option_ID = instclsPublic.MakeOptionID
+                    End If
+                    ShowStoredRecording()
                 End If
-                ShowStoredRecording()
-            End If
+            Catch ex As Exception
+                MessageBox.Show(ex.StackTrace.ToString, "open_Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End Try
         Else
             bViewSigal = False
             ButtonVisible(False)

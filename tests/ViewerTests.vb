@@ -1,0 +1,375 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports MEGG_4
+
+''' <summary>
+''' The recording viewer (frmAcquisition opened on a file) as the main window opens it, and the
+''' edits it offers: select a region, export or delete it, the meal mark, save as.
+''' </summary>
+Public Class ViewerTests
+    Private Shared ReadOnly FileDat As String = Path.Combine(Application.StartupPath, "FileDat")
+
+    ''' <summary>A patient with one study whose recording lies in FileDat; returns the patient number.</summary>
+    Private Function NewStudy(ByVal samples(,) As Single, ByVal beforeMeal As Integer) As String
+        Dim id = "V" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim fileName = id & "-张三-20261201-1.egg"
+        Directory.CreateDirectory(FileDat)
+        EggFile.Write(Path.Combine(FileDat, fileName), id, "张三", samples, "Version 1.3.0.3", beforeMeal)
+        Command("insert into patient (病人编号,病人名称,性别,年龄) values (?,?,?,?)", id, "张三", "男", "40").ExecuteNonQuery()
+        Command("insert into study (病人编号,操作编号,操作类型,数据路径,医生,操作者,日期,分析,打印) values (?,?,?,?,?,?,?,?,?)",
+                id, id & "-1", "胃电图检测", fileName, "", "", "2026-12-01", "否", "否").ExecuteNonQuery()
+        Return id
+    End Function
+
+    Private Shared Function Command(ByVal sql As String, ByVal ParamArray values() As Object) As OleDbCommand
+        Dim cn As New OleDbConnection(strConnAccess)
+        cn.Open()
+        Dim cmd As New OleDbCommand(sql) With {.Connection = cn}
+        For Each v In values
+            cmd.Parameters.AddWithValue("?", v)
+        Next
+        Return cmd
+    End Function
+
+    ''' <summary>Column 0 of each row a query gives, as text.</summary>
+    Private Shared Function Rows(ByVal sql As String, ByVal ParamArray values() As Object) As List(Of String)
+        Dim found As New List(Of String)
+        Dim r = Command(sql, values).ExecuteReader()
+        While r.Read()
+            found.Add(r.GetValue(0).ToString())
+        End While
+        r.Close()
+        Return found
+    End Function
+
+    ''' <summary>Shows the main window and, when id is given, selects that patient's first study.</summary>
+    Private Function MainWindow(Optional ByVal id As String = Nothing) As Form1
+        ' Form1 as the program's default instance, which its other windows refer to.
+        Dim forms = GetType(Form1).Assembly.GetType("MEGG_4.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Dim f = CType(forms.GetType().GetProperty("Form1").GetValue(forms), Form1)
+        Directory.CreateDirectory(FileDat)
+        f.Show()
+        If id IsNot Nothing Then
+            For i = 0 To f.dgPatient.RowCount - 1
+                If f.dgPatient(0, i).Value.ToString() = id Then f.dgPatient.CurrentCell = f.dgPatient(0, i)
+            Next
+            f.dgChild.CurrentCell = f.dgChild(0, 0)
+        End If
+        Return f
+    End Function
+
+    ''' <summary>Opens the study's recording with 浏览数据 and runs check in the viewer.</summary>
+    Private Sub Browse(ByVal id As String, ByVal check As Action(Of frmAcquisition))
+        Dim f = MainWindow(id)
+        InViewer(AddressOf f.tspbtnOpen.PerformClick, check)
+        f.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Runs open, and check in the viewer that open shows once the viewer has loaded (no message box
+    ''' or file dialog of its Load is left), then closes the viewer. The check runs from the viewer's
+    ''' own message loop, so the dialogs it opens are answered; what it throws is thrown here.
+    ''' </summary>
+    Private Shared Sub InViewer(ByVal open As Action, ByVal check As Action(Of frmAcquisition))
+        Dim failure As Exception = Nothing
+        UiDriver.OnForm("frmAcquisition") = Sub(v)
+                                                Dim wait As New Timer With {.Interval = 100}
+                                                AddHandler wait.Tick, Sub()
+                                                                          If Application.OpenForms.Cast(Of Form)().Any(Function(x) x.Visible AndAlso (x.GetType().Name = "MessageBoxForm" OrElse x.GetType().Name = "DialogForm")) Then Return
+                                                                          wait.Dispose()
+                                                                          v.BeginInvoke(New MethodInvoker(Sub()
+                                                                                                              Try
+                                                                                                                  UiDriver.Pump(300)
+                                                                                                                  check(CType(v, frmAcquisition))
+                                                                                                              Catch ex As Exception
+                                                                                                                  failure = ex
+                                                                                                              Finally
+                                                                                                                  v.Close()
+                                                                                                              End Try
+                                                                                                          End Sub))
+                                                                      End Sub
+                                                wait.Start()
+                                            End Sub
+        open()
+        If failure IsNot Nothing Then Throw New Exception("in the viewer: " & failure.Message, failure)
+    End Sub
+
+    Private Shared Sub Mouse(ByVal v As frmAcquisition, ByVal handler As String, ByVal button As MouseButtons, ByVal x As Integer, ByVal y As Integer)
+        GetType(Control).GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(v.PictureBox1, {New MouseEventArgs(button, 1, x, y, 0)})
+        UiDriver.Pump(200)
+    End Sub
+
+    ''' <summary>Drags a selection from x1 to x2 with 选择波形 and picks it for the context menu.</summary>
+    Private Shared Sub SelectRegion(ByVal v As frmAcquisition, ByVal x1 As Integer, ByVal x2 As Integer)
+        v.tspbtnSelect.PerformClick()
+        Mouse(v, "OnMouseMove", MouseButtons.None, x1, 100)
+        Mouse(v, "OnMouseDown", MouseButtons.Left, x1, 100)
+        Mouse(v, "OnMouseMove", MouseButtons.Left, x2, 100)
+        Mouse(v, "OnMouseUp", MouseButtons.Left, x2, 100)
+        Mouse(v, "OnMouseDown", MouseButtons.Left, (x1 + x2) \ 2, 100)
+        Mouse(v, "OnMouseUp", MouseButtons.Left, (x1 + x2) \ 2, 100)
+    End Sub
+
+    Private Shared Function Read(ByVal file As String) As Boolean
+        Return New clsPublic().Readfile_data(New FileStream(file, FileMode.Open))
+    End Function
+
+    <Fact>
+    Public Sub BrowseButtonShowsTheStudysRecording()
+        Dim samples = EggFile.Sines(3000, 3, 4, 5, 6)
+        Dim id = NewStudy(samples, 1800)
+        Dim held(,) As Single = Nothing
+        UiDriver.Start()
+        Browse(id, Sub(v)
+                       Assert.True(bViewSigal)
+                       Assert.True(v.BtPlay.Enabled)
+                       Assert.Equal("| 病人编号：" & id & "  病人姓名：张三", v.PatientInformation.Text)
+                       Assert.Equal(3000, r_DisplayDataIndex)
+                       Assert.Equal(1800, BeforeEatDataIndex)
+                       held = CType(r_DisplayData.Clone(), Single(,))
+                   End Sub)
+        Assert.NotNull(held)
+        For i = 0 To 2999
+            For c = 0 To 3
+                Assert.Equal(samples(c, i), held(c, i))
+            Next
+        Next
+        Assert.Empty(UiDriver.Messages)
+    End Sub
+
+    Private Shared Function Field(ByVal v As frmAcquisition, ByVal name As String) As Object
+        Return GetType(frmAcquisition).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(v)
+    End Function
+
+    Private Shared Function NewDir() As String
+        Dim d = Path.Combine(Path.GetTempPath(), "megg-view-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(d)
+        Return d
+    End Function
+
+    <Fact>
+    Public Sub FileOpenShowsAnOutsideRecordingUnderATemporaryPatient()
+        Dim id = "W" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim name = id & "-李四-20261201-7.egg"
+        Dim outside = Path.Combine(NewDir(), name)
+        Dim samples = EggFile.Sines(1500, 3, 3, 6, 6)
+        EggFile.Write(outside, id, "李四", samples)
+        Dim held As Single = 0
+        UiDriver.Start()
+        Dim f = MainWindow()
+        UiDriver.Files.Enqueue(outside)
+        InViewer(AddressOf f.tspOpen.PerformClick, Sub(v)
+                                                       Assert.True(OpenExternalFile)
+                                                       Assert.Equal(1500, r_DisplayDataIndex)
+                                                       held = r_DisplayData(2, 700)
+                                                   End Sub)
+        f.Close()
+        Assert.Equal(samples(2, 700), held)
+        Assert.Contains("系统数据库中没有该病人信息，系统已自动添加该病人信息!", UiDriver.Messages)
+        Assert.Equal({"TEMP\" & name}, Rows("select 数据路径 from study where 病人编号=?", "temp-" & id).ToArray())
+        Assert.True(File.Exists(Path.Combine(FileDat, "TEMP", name)))
+    End Sub
+
+    <Fact>
+    Public Sub OpenButtonOfTheViewerShowsAnotherRecording()
+        Dim id = NewStudy(EggFile.Sines(1500, 3, 3, 3, 3), 1500)
+        Dim other = Path.Combine(NewDir(), "other.egg")
+        Dim samples = EggFile.Sines(2500, 4, 5, 6, 7)
+        EggFile.Write(other, "X" & id, "王五", samples)
+        Dim held(3) As Single
+        UiDriver.Start()
+        Browse(id, Sub(v)
+                       UiDriver.Files.Enqueue(other)
+                       v.tspbtnOpen.PerformClick()
+                       UiDriver.Pump(300)
+                       Assert.True(bViewSigal)
+                       Assert.Equal(2500, r_DisplayDataIndex)
+                       Assert.Equal("| 文件路径：" & other, v.EggFilePath.Text)
+                       For c = 0 To 3 : held(c) = r_DisplayData(c, 2499) : Next
+                   End Sub)
+        For c = 0 To 3
+            Assert.Equal(samples(c, 2499), held(c))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ExportedRegionReopensWithExactlyTheSelectedSamples()
+        Dim samples = EggFile.Sines(6000, 3, 4, 5, 6)
+        Dim id = NewStudy(samples, 6000)
+        Dim exported = Path.Combine(NewDir(), "part.egg")
+        Dim first, last As Integer
+        UiDriver.Start()
+        Browse(id, Sub(v)
+                       v.NumericX.Value = 3000
+                       SelectRegion(v, 200, 1000)
+                       first = DeleteSingalStartPosition : last = DeleteSingalEndPosition
+                       UiDriver.Files.Enqueue(exported)
+                       v.数据导出ToolStripMenuItem2.PerformClick()
+                   End Sub)
+        Assert.Contains("文件保存成功！", UiDriver.Messages)
+        Assert.True(last - first > 1200)
+        Assert.True(Read(exported))
+        Assert.Equal(last - first, r_DisplayDataIndex)
+        For i = 0 To r_DisplayDataIndex - 1
+            For c = 0 To 3
+                Assert.Equal(samples(c, first + i), r_DisplayData(c, i))
+            Next
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub DeletedRegionIsGoneAfterSaveAsAndReopen()
+        Dim samples = EggFile.Sines(6000, 3, 4, 5, 6)
+        Dim id = NewStudy(samples, 2000)
+        Dim saved = Path.Combine(NewDir(), "cut.egg")
+        Dim first, n As Integer
+        UiDriver.Start()
+        Browse(id, Sub(v)
+                       SelectRegion(v, 300, 700)
+                       first = DeleteSingalStartPosition : n = DeleteSingalNumber
+                       v.数据删除ToolStripMenuItem.PerformClick()
+                       Assert.Equal(6000 - n, r_DisplayDataIndex)
+                       Assert.Null(v.PictureBox1.ContextMenuStrip)
+                       UiDriver.Files.Enqueue(saved) : v.tspbtnSave.PerformClick()
+                   End Sub)
+        Assert.True(n > 0)
+        Assert.True(Read(saved))
+        Assert.Equal(6000 - n, r_DisplayDataIndex)
+        Assert.Equal(6000 - n, BeforeEatDataIndex + AfterEatDataIndex)
+        Assert.Equal(4000, AfterEatDataIndex)
+        For i = 0 To r_DisplayDataIndex - 1
+            Assert.Equal(samples(1, If(i < first, i, i + n)), r_DisplayData(1, i))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub SavingOverALongerRecordingLeavesNoTail()
+        Dim dir = NewDir()
+        Dim opened = Path.Combine(dir, "opened.egg")
+        Dim over = Path.Combine(dir, "over.egg")
+        Dim fresh = Path.Combine(dir, "fresh.egg")
+        EggFile.Write(opened, "T1", "张三", EggFile.Sines(1500, 3, 3, 3, 3), "Version 1.3.0.3")
+        EggFile.Write(over, "T1", "张三", EggFile.Sines(9000, 3, 3, 3, 3), "Version 1.3.0.3")
+        Assert.True(Read(opened))
+        Dim saver As New clsPublic
+        saver.SaveFile(fresh, False)
+        saver.SaveFile(over, False)
+        Assert.Equal(File.ReadAllBytes(fresh), File.ReadAllBytes(over))
+        Assert.True(Read(over))
+        Assert.Equal(1500, r_DisplayDataIndex)
+    End Sub
+
+    <Fact>
+    Public Sub MealMarkInsertedThenBeforeMealDataDeleted()
+        Dim samples = EggFile.Sines(5000, 3, 4, 5, 6)
+        Dim id = NewStudy(samples, 5000)
+        Dim saved = Path.Combine(NewDir(), "meal.egg")
+        Dim mark As Integer
+        UiDriver.Start()
+        Browse(id, Sub(v)
+                       GetType(Control).GetMethod("OnMouseEnter", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(v.PictureBox1, {EventArgs.Empty})
+                       v.tspMenuInsertFoodmark.PerformClick()
+                       Mouse(v, "OnMouseMove", MouseButtons.None, 500, 100)
+                       Mouse(v, "OnMouseDown", MouseButtons.Left, 500, 100)
+                       mark = BeforeEatDataIndex
+                       Assert.Equal(5000 - mark, AfterEatDataIndex)
+                       v.tspMenuDeleteBefore.PerformClick()
+                       Assert.Equal(5000 - mark, r_DisplayDataIndex)
+                       UiDriver.Files.Enqueue(saved) : v.tspbtnSave.PerformClick()
+                   End Sub)
+        Assert.Contains("未发现用餐标记，请确定在此处插入用餐标记吗？", UiDriver.Messages)
+        Assert.InRange(mark, 100, 400)
+        Assert.True(Read(saved))
+        Assert.Equal(5000 - mark, r_DisplayDataIndex)
+        Assert.Equal(0, BeforeEatDataIndex)
+        For c = 0 To 3
+            Assert.Equal(samples(c, mark), r_DisplayData(c, 0))
+            Assert.Equal(samples(c, 4999), r_DisplayData(c, r_DisplayDataIndex - 1))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ZeroLineDragYScaleAndPlayMoveTheView()
+        Dim id = NewStudy(EggFile.Sines(5000, 3, 4, 5, 6), 5000)
+        UiDriver.Start()
+        Browse(id, Sub(v)
+                       GetType(Control).GetMethod("OnMouseEnter", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(v.PictureBox1, {EventArgs.Empty})
+                       UiDriver.Pump(300)
+                       Dim zero = CType(Field(v, "ScaleZeroPos"), Integer())
+                       Dim rows = CType(Field(v, "chan_rect"), Drawing.Rectangle())
+                       Dim h = CSng(Field(v, "chan_h"))
+                       Assert.Equal(50, rows(1).Width)
+                       Assert.Equal(CInt(h * 1.5), zero(1))
+                       Mouse(v, "OnMouseMove", MouseButtons.None, 60, zero(1))
+                       Mouse(v, "OnMouseDown", MouseButtons.Left, 60, zero(1))
+                       Mouse(v, "OnMouseMove", MouseButtons.Left, 60, zero(1) + 20)
+                       Mouse(v, "OnMouseUp", MouseButtons.Left, 60, zero(1) + 20)
+                       Assert.Equal(CInt(h * 1.5) + 20, CType(Field(v, "ScaleZeroPos"), Integer())(1))
+
+                       v.NumericY.Value = 1000
+                       UiDriver.Pump(300)
+                       Assert.Equal(h / 1000, CType(Field(v, "ampY"), Single())(0))
+
+                       v.TBSpeed.Value = 6
+                       v.BtPlay.PerformClick()
+                       UiDriver.Pump(600)
+                       v.BtPlay.PerformClick()
+                       Assert.True(r_dataStart >= 6 * 3)
+                       Assert.Equal(r_dataStart, v.HScrollBar1.Value)
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MergeInsideTheProgramGivesFileStudyAndPatient()
+        Dim id = "M" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim dir = NewDir()
+        Dim before = Path.Combine(dir, "before.egg")
+        Dim after = Path.Combine(dir, "after.egg")
+        EggFile.Write(before, id, "赵六", EggFile.Sines(1300, 3, 3, 3, 3))
+        EggFile.Write(after, id, "赵六", EggFile.Sines(1500, 6, 6, 6, 6))
+        UiDriver.Start()
+        Dim f = MainWindow()
+        ' From the merge window's own message loop, so that its open dialogs are answered.
+        UiDriver.OnForm("frmMeggfileMerge") = Sub(m) m.BeginInvoke(New MethodInvoker(
+                                                  Sub()
+                                                      Dim merge = CType(m, frmMeggfileMerge)
+                                                      UiDriver.Files.Enqueue(before) : merge.Button1.PerformClick()
+                                                      UiDriver.Files.Enqueue(after) : merge.Button2.PerformClick()
+                                                      merge.Button3.PerformClick()
+                                                  End Sub))
+        f.tspMenuDataMerge.PerformClick()
+        Dim shown = f.dgChild(3, 0).Value.ToString()
+        f.Close()
+        Dim paths = Rows("select 数据路径 from study where 病人编号=?", id)
+        Assert.Equal(1, paths.Count)
+        Assert.Equal(paths(0), shown)
+        Assert.StartsWith("merge-" & id & "-赵六-", paths(0))
+        Assert.Equal({id}, Rows("select 病人编号 from patient where 病人编号=?", id).ToArray())
+        Assert.True(Read(Path.Combine(FileDat, paths(0))))
+        Assert.Equal(2800, r_DisplayDataIndex)
+        Assert.Equal(1300, BeforeEatDataIndex)
+        Assert.Equal(EggFile.Sines(1500, 6, 6, 6, 6)(0, 10), r_DisplayData(0, 1310))
+    End Sub
+
+    <Fact>
+    Public Sub RecordingsAndCutsUnderTwoMinutesAreRefused()
+        Dim shortId = NewStudy(EggFile.Sines(1100, 3, 3, 3, 3), 1100)
+        Dim id = NewStudy(EggFile.Sines(1500, 3, 3, 3, 3), 1500)
+        Dim exported = Path.Combine(NewDir(), "part.egg")
+        UiDriver.Start()
+        Browse(shortId, Sub(v) Assert.False(bViewSigal))
+        Browse(id, Sub(v)
+                       SelectRegion(v, 100, 1200)
+                       UiDriver.Files.Enqueue(exported)
+                       v.数据导出ToolStripMenuItem2.PerformClick()
+                       v.数据删除ToolStripMenuItem.PerformClick()
+                       Assert.Equal(1500, r_DisplayDataIndex)
+                       v.取消选中ToolStripMenuItem.PerformClick()
+                       Assert.Null(v.PictureBox1.ContextMenuStrip)
+                   End Sub)
+        Assert.Equal({"该文件数据小于2分钟，无法分析", "选择数据小于2分钟，不允许保存", "删除信号过长，删除后信号量必需大于2分钟！"},
+                     UiDriver.Messages.Where(Function(m) m.Contains("2分钟")).ToArray())
+        Assert.False(File.Exists(exported))
+    End Sub
+End Class
