@@ -189,6 +189,14 @@ Partial Public Class frmAcquisition
         instfrmElectrodePoint.ShowDialog()
     End Sub
 
+    ''' <summary>
+    ''' Shows or hides the dominant-frequency panel; its timer runs only while the panel shows.
+    ''' </summary>
+    Private Sub tspbtnMaindsp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tspbtnMaindsp.Click
+        Panel2.Visible = Not Panel2.Visible
+        Timer_psd.Enabled = Panel2.Visible
+    End Sub
+
     Private Sub tspbtnDsp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tspbtnDsp.Click
         '功能：实现频谱分析的功能
         '返回值：无

@@ -175,6 +175,51 @@ Public Class frmDsp
         GC.Collect()
 
     End Sub
+    ''' <summary>
+    ''' Lays out the four channel spectra two by two inside (x, y, w, h): channel 1 top left, 2 top
+    ''' right, 3 bottom left, 4 bottom right, iPictureEdgeSpace from the edges and iPictureSpace
+    ''' apart. Each plot gets its axes (DrawXY2021) and its before and after curves
+    ''' (DrawLine_wave2021), scaled to that channel's largest and smallest dB value. Channels not
+    ''' both selected and analysed leave their place empty.
+    ''' </summary>
+    Private Sub InitPictureBox(ByVal gg As Graphics, ByVal x As Integer, ByVal y As Integer, ByVal w As Integer, ByVal h As Integer)
+        If Not bfileInput Then Exit Sub
+        iPictureWidth = (w - iPictureEdgeSpace * 2 - iPictureSpace) \ 2
+        iPictureHight = (h - iPictureEdgeSpace * 2 - iPictureSpace) \ 2
+        If iPictureWidth <= _xx_left Or iPictureHight <= 0 Then Exit Sub
+        For ch As Integer = 0 To iPictureCount - 1
+            If Not (bChannelSelectedSample(ch) And AnalyseChannel(ch)) Then Continue For
+            Dim f, f_after, fds_b, fds_a As Single()
+            Select Case ch
+                Case 0
+                    f = fs : f_after = fs_after : fds_b = fds : fds_a = fds_after
+                Case 1
+                    f = fs2 : f_after = fs2_after : fds_b = fds2 : fds_a = fds2_after
+                Case 2
+                    f = fs3 : f_after = fs3_after : fds_b = fds3 : fds_a = fds3_after
+                Case Else
+                    f = fs4 : f_after = fs4_after : fds_b = fds4 : fds_a = fds4_after
+            End Select
+            If fds_b Is Nothing Or f Is Nothing Then Continue For
+            ' Without an after-meal part its spectrum is missing; DrawLine_wave2021 draws the
+            ' after curve only past 1200 after-meal samples, so the before curve stands in.
+            If fds_a Is Nothing Or f_after Is Nothing Then
+                fds_a = fds_b
+                f_after = f
+            End If
+            Dim y_max As Single = Single.MinValue
+            Dim y_min As Single = Single.MaxValue
+            For i As Integer = 0 To fds_b.Length \ 2 - 1
+                y_max = Math.Max(y_max, Math.Max(fds_b(i), fds_a(Math.Min(i, fds_a.Length - 1))))
+                y_min = Math.Min(y_min, Math.Min(fds_b(i), fds_a(Math.Min(i, fds_a.Length - 1))))
+            Next
+            Dim px As Integer = x + iPictureEdgeSpace + (ch Mod 2) * (iPictureWidth + iPictureSpace)
+            Dim py As Integer = y + iPictureEdgeSpace + (ch \ 2) * (iPictureHight + iPictureSpace)
+            If bxy Then gg.DrawRectangle(Pens.Gray, px, py, iPictureWidth, iPictureHight)
+            DrawXY2021(px, py, iPictureWidth, iPictureHight, y_max, y_min)
+            DrawLine_wave2021(ch, px, py, iPictureWidth, iPictureHight, y_max, y_min, f, f_after, fds_b, fds_a)
+        Next ch
+    End Sub
     Private Sub DrawXY2021(ByVal x_start As Integer, ByVal y_start As Integer, ByVal x_width As Integer, ByVal y_height As Integer, ByVal y_max As Single, ByVal y_min As Single)
         Try
             ' Same padding and scaling as DrawLine_wave2021; both must change together so the tick

@@ -26,6 +26,23 @@ Public Class frmFFTRun
         AddHandler Me.Load, AddressOf frmFFTRun_Load
     End Sub
 
+    ''' <summary>
+    ''' Sizes the drawing to PictureBox1 (four channel rows), creates the bitmap, the helper and
+    ''' the scale font the drawing uses, and starts Timer1, which draws the running spectrum.
+    ''' </summary>
+    Private Sub frmFFTRun_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+        instclsPublic = New clsPublic
+        psd_w = Math.Max(PictureBox1.Width, 1)
+        psd_h = Math.Max(PictureBox1.Height, 1)
+        psd_start = 0
+        chan_h = psd_h / 4
+        rect_dsp = New Rectangle(0, 0, psd_w, psd_h)
+        gdsp_bmp = New Bitmap(psd_w, psd_h)
+        font_kedu = New Font("宋体", 9, FontStyle.Regular)
+        Timer1.Interval = 500
+        Timer1.Enabled = True
+    End Sub
+
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Try
             ' A new Graphics is made on each tick and disposed before the blit. The bitmap keeps

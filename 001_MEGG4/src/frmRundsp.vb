@@ -126,6 +126,63 @@ Public Class frmRundsp
         AddHandler Timer1.Tick, AddressOf Timer1_Tick
     End Sub
 
+    ''' <summary>
+    ''' When the user kept the stored analysis (afresh_analyse False) there is nothing to draw
+    ''' and the window closes. A fresh analysis is stored under option_ID with its power ratios,
+    ''' so the periodogram, the result report and the conclusion can read it back.
+    ''' </summary>
+    Private Sub frmRundsp_Shown(ByVal sender As Object, ByVal e As System.EventArgs)
+        If Not afresh_analyse Then
+            Me.Close()
+            Exit Sub
+        End If
+        If Not bfileInput Then Exit Sub
+        For ch As Integer = 0 To 3
+            If BeforeEat_ds(ch) <> 0 Then
+                RP(ch) = (AfterEat_ds(ch) / BeforeEat_ds(ch) * 100 \ 1) / 100
+            Else
+                RP(ch) = 0
+            End If
+        Next
+        instclsPublic.AnalyseDataStorage()
+    End Sub
+
+    ''' <summary>
+    ''' Draws the four channels' running spectra into gbmp, one quadrant each in channel order
+    ''' (the quadrants PictureSaveToDatabase crops: x from 110, y from 60, rect_w \ 2 by
+    ''' rect_h \ 2), and copies it onto PictureBox1. A channel whose before-meal analysis did not
+    ''' succeed leaves its quadrant empty.
+    ''' </summary>
+    Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
+        g = Graphics.FromImage(gbmp)
+        g.PixelOffsetMode = Drawing2D.PixelOffsetMode.Half
+        g.SmoothingMode = Drawing2D.SmoothingMode.HighSpeed
+        g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
+        g.FillRectangle(Brushes.White, New Rectangle(0, 0, gbmp.Width, gbmp.Height))
+        Y4 = PictureBox1.Height - 10
+        For i As Integer = 0 To 3
+            If bdanalysis(i * 2) <> 1 Then Continue For
+            ' The lowest line's baseline lies 10 px below y_input; it is kept 10 px inside the
+            ' quadrant's bottom edge.
+            Dim x_input As Integer = 110 + (i Mod 2) * (rect_w \ 2)
+            Dim y_input As Integer = 60 + (i \ 2 + 1) * (rect_h \ 2) - 20
+            Dim bDrawn As Boolean
+            Select Case i
+                Case 0
+                    bDrawn = DrawLineToPicturebox(1, strArray1, strArray5, strArrayResult, g, x_input, y_input)
+                Case 1
+                    bDrawn = DrawLineToPicturebox(2, strArray2, strArray6, strArrayResult1, g, x_input, y_input)
+                Case 2
+                    bDrawn = DrawLineToPicturebox(3, strArray3, strArray7, strArrayResult2, g, x_input, y_input)
+                Case Else
+                    bDrawn = DrawLineToPicturebox(4, strArray4, strArray8, strArrayResult3, g, x_input, y_input)
+            End Select
+            If Not bDrawn Then Exit For
+        Next
+        g.Dispose()
+        PictureBox1.CreateGraphics.DrawImage(gbmp, 0, 0)
+    End Sub
+
     Private Sub InitPdsfftAnalysisData()
         '初试化一个通道的数据
         Dim pData() As Single
