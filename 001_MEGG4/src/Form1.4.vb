@@ -444,9 +444,9 @@ Partial Public Class Form1
             AfterEatCollectionBool = True
 
             NormalWavePercent = 65
-            NormalPLow = 9
-            NormalPHigh = 12
-            NormalWavePercent = 65
+            NormalPLow2 = 9
+            NormalPHigh2 = 12
+            NormalWavePercent2 = 65
 
 
             Weidou_channel = 2

@@ -680,7 +680,7 @@ Public Class frmDsp
             End If
 
 
-            For i As Integer = 0 To d - 1 Step fz
+            For i As Integer = 0 To pLength - 1 Step fz
                 x(c) = pdata(iChannel, i)
                 c = c + 1
             Next

@@ -349,8 +349,9 @@ Public Class frmFFTRun
             ' The index is used directly in t, which has M entries, so it must be below M.
             iMax = instclsPublic.GetMax_data(ps, ps.Length)
 
-            ' Example: iMax = 512 gives t = 0.5, then 0.5 * 1000 * 60 / 2 / 1025 ≈ 14.63.
-            max_cpm = t(iMax) * 1000 * 60 / 2 / M
+            ' t is a fraction of the Nyquist frequency, 30 cpm at one sample a second. Example:
+            ' iMax = 103 gives t = 0.1, that is 3 cpm.
+            max_cpm = t(iMax) * 60 / 2
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "信息提示...", _
                           MessageBoxButtons.OK, MessageBoxIcon.Information)
