@@ -188,7 +188,6 @@ Partial Class frmRundsp
         Me.ToolStrip1.Size = New System.Drawing.Size(823, 41)
         Me.ToolStrip1.TabIndex = 1
         Me.ToolStrip1.Text = "ToolStrip1"
-        Me.ToolStrip1.Visible = False
         '
         'tspbtnNew
         '

@@ -935,8 +935,8 @@ Public Class frmRundsp
                 option_date = ""
             End If
 
-            Dim filepath As String = Application.StartupPath & "\pic1.jpg"
-            Dim filepath2 As String = Application.StartupPath & "\pic2.jpg"
+            Dim filepath As String = Application.StartupPath & "/pic1.jpg"
+            Dim filepath2 As String = Application.StartupPath & "/pic2.jpg"
             gbmp.Save(filepath, System.Drawing.Imaging.ImageFormat.Jpeg)
             '-- get image and resize 
 
