@@ -2935,8 +2935,8 @@ Public Class clsPublic
                 szSignalRate = ReportResultRead(sType, "餐前")
             End If
 
-            ' Reaching the threshold counts as normal. Below it, any of the three rhythm types
-            ' gives the same abnormal status.
+            ' Reaching the threshold counts as normal. Below it, the largest of the three other
+            ' rhythms is named.
             If (m_normal >= m_NORMALHZ) Then
                 Normal_status = "正常"
 
@@ -2945,11 +2945,11 @@ Public Class clsPublic
                 j = Math.Max(j, m_arrhythima)
 
                 If (m_brady = j) Then
-                    Normal_status = "异常"
+                    Normal_status = "异常（胃动过缓）"
                 ElseIf (m_arrhythima = j) Then
-                    Normal_status = "异常"
+                    Normal_status = "异常（胃节律紊乱）"
                 ElseIf (m_tahcy = j) Then
-                    Normal_status = "异常"
+                    Normal_status = "异常（胃动过速）"
                 End If
             End If
 

@@ -29,12 +29,12 @@ Public Class frmExamineConclusion
             ' A non-empty header replaces whatever text the box held; an empty one leaves the
             ' existing text to be appended to.
             If xmlstr <> "" Then
-                rtbDiagnose_result.Text = xmlstr & vbCr
+                rtbDiagnose_result.Text = xmlstr & vbLf
             End If
             ' Averages are percentages; /100 passes fractions, so 70 becomes 0.7. The fifth
             ' argument 0 marks the averaged line, while the per-channel calls pass iGastria.
             instclsPublic.EGG_Diagnoise(avg_normal / 100, avg_brady / 100, avg_tahcy / 100, avg_arrhythima / 100, 0, value, False, "胃电")
-            rtbDiagnose_result.Text = rtbDiagnose_result.Text & "餐前" & vbCr & "    " & value
+            rtbDiagnose_result.Text = rtbDiagnose_result.Text & "餐前" & vbLf & "    " & value
             ' CSng throws on an empty string, so the before-meal per-channel line is skipped when
             ' that cell is empty.
             If bweidouSatus = True And myArr(Weidou_channel, 0) <> "" Then
@@ -47,7 +47,7 @@ Public Class frmExamineConclusion
             If AfterEatDataIndex >= 1200 Then
                 Call GetAverageParameter(0, 3, myArr2, avg_normal, avg_brady, avg_tahcy, avg_arrhythima)
                 instclsPublic.EGG_Diagnoise(avg_normal / 100, avg_brady / 100, avg_tahcy / 100, avg_arrhythima / 100, 0, value, True, "胃电")
-                rtbDiagnose_result.Text = rtbDiagnose_result.Text & vbCr & "餐后" & vbCr & "    " & value
+                rtbDiagnose_result.Text = rtbDiagnose_result.Text & vbLf & "餐后" & vbLf & "    " & value
                 If bweidouSatus = True Then
                     instclsPublic.EGG_Diagnoise(CSng(myArr2(Weidou_channel, 0)) / 100, CSng(myArr2(Weidou_channel, 1)) / 100, CSng(myArr2(Weidou_channel, 2)) / 100, CSng(myArr2(Weidou_channel, 3)) / 100, iGastria, value, True, "胃电")
                     rtbDiagnose_result.Text = rtbDiagnose_result.Text & value
@@ -55,14 +55,14 @@ Public Class frmExamineConclusion
                 ' _avg_beforeeat_ds and _avg_After_ds stay 0 when no channel qualifies.
                 Call GetDspRP(0, 3, _avg_beforeeat_ds, _avg_After_ds)
                 instclsPublic.EGG_PR(_avg_beforeeat_ds, _avg_After_ds, _normal, True, value, "胃电", 0)
-                rtbDiagnose_result.Text = rtbDiagnose_result.Text & vbCr & "功率比" & vbCr & "    " & value
+                rtbDiagnose_result.Text = rtbDiagnose_result.Text & vbLf & "功率比" & vbLf & "    " & value
                 If bweidouSatus = True Then
 
                     instclsPublic.EGG_PR(BeforeEat_ds(Weidou_channel), AfterEat_ds(Weidou_channel), _normal, True, value, "胃电", iGastria)
-                    rtbDiagnose_result.Text = rtbDiagnose_result.Text & vbCr & "    " & value
+                    rtbDiagnose_result.Text = rtbDiagnose_result.Text & vbLf & "    " & value
                 End If
 
-                rtbDiagnose_result.Text = rtbDiagnose_result.Text & vbCr
+                rtbDiagnose_result.Text = rtbDiagnose_result.Text & vbLf
             End If
         End If
 
@@ -70,7 +70,7 @@ Public Class frmExamineConclusion
 
             If bChannelSelectedSample(0) = True Or bChannelSelectedSample(1) = True Then
                 Dim channel0 As String = instclsPublic.ReportResultRead("肠电", "")
-                rtbDiagnose_result.Text = rtbDiagnose_result.Text & vbCr & channel0 & vbCr & instclsPublic.GetElectroonDiagnosis()
+                rtbDiagnose_result.Text = rtbDiagnose_result.Text & vbLf & channel0 & vbLf & instclsPublic.GetElectroonDiagnosis()
 
             End If
 
