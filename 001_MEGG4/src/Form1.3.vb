@@ -8,7 +8,7 @@ Partial Public Class Form1
         ' the current process is counted too.
         If System.Diagnostics.Process.GetProcessesByName(System.Diagnostics.Process.GetCurrentProcess.ProcessName).Length > 1 Then
             MsgBox("该程序[" & System.Diagnostics.Process.GetCurrentProcess.ProcessName & "]已经运行了！")
-            Me.Dispose()
+            End
         End If
 
 
@@ -162,7 +162,7 @@ Partial Public Class Form1
 
         Dim strTablename As String
         ' When this returns True, the upgrade ends with a restart prompt, SystemCollocateWrite and
-        ' Me.Dispose. So the patient list below is reached only on runs that skip this block.
+        ' End. So the patient list below is reached only on runs that skip this block.
         If instclsPublic.SystemCollocateRead() = True Then
             ' MSysObjects is Jet's system table. A matching row means AnalyseData already exists.
             strSql = "select * from MSysObjects where name='AnalyseData'"
@@ -213,13 +213,11 @@ Partial Public Class Form1
             End Try
             MessageBox.Show("数据库更新完成,请重新启动系统！", "信息提示", MessageBoxButtons.OK, MessageBoxIcon.Information)
             instclsPublic.SystemCollocateWrite()
-            Me.Dispose()
+            End
         End If
         Try
             Call RefreshPatientTableInfo()
             Call iniCmbWord("select * from patient", cmbWord)
-            ' iniCmbWord adds items only when patient has at least one row. With an empty table
-            ' Items.Item(0) throws, and the Catch shows the message.
             cmbWord.Text = cmbWord.Items.Item(0)
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -231,7 +229,8 @@ Partial Public Class Form1
         Dim ssCommandValue As String
 
         ssCommandValue = Microsoft.VisualBasic.Command()
-        If ssCommandValue <> "" Then
+        ' Only an existing file is opened: other arguments would stop the start with an exception.
+        If File.Exists(ssCommandValue.Replace("""", "")) Then
             ' Quotes are stripped, so a quoted path with spaces becomes a plain file path.
             ssCommandValue = ssCommandValue.Replace("""", "")
             Dim View_datgaPath1 As System.IO.Stream
@@ -293,17 +292,17 @@ Partial Public Class Form1
             oledbDa1 = New OleDbDataAdapter("select * from person where 职务='医师'", oleDbConnection1)
             oledbDa1.Fill(ds, "person")
             ' Each combo gets its own DataSet, so the doctor and operator lists keep separate
-            ' current positions. The display member is table-qualified because the source is a
-            ' DataSet.
-            Me.cbdoctorName.DataSource = ds
-            Me.cbdoctorName.DisplayMember = "person.医生姓名"
+            ' current positions. The source is the person table itself: bound to the DataSet,
+            ' Mono's ComboBox shows the DataSet's type name instead of the names.
+            Me.cbdoctorName.DataSource = ds.Tables("person")
+            Me.cbdoctorName.DisplayMember = "医生姓名"
         End If
         Dim ds1 As New DataSet
         If True Then
             oledbDa1 = New OleDbDataAdapter("select * from person where 职务='操作者'", oleDbConnection1)
             oledbDa1.Fill(ds1, "person")
-            Me.cboptionName.DataSource = ds1
-            Me.cboptionName.DisplayMember = "person.医生姓名"
+            Me.cboptionName.DataSource = ds1.Tables("person")
+            Me.cboptionName.DisplayMember = "医生姓名"
         End If
     End Sub
 
@@ -320,7 +319,8 @@ Partial Public Class Form1
     Private Sub iniCmbWord(ByVal strsql As String, ByVal cmb As System.Windows.Forms.ComboBox)
         Dim k As Integer
         oleDbReader = instclsPublic.DataReader(oleDbConnection1, strsql)
-        If oleDbReader.Read Then
+        ' The column names come with the reader, rows or not, so an empty table lists them too.
+        If oleDbReader.FieldCount > 0 Then
             Dim ncolumn = oleDbReader.FieldCount
 
             For k = 0 To ncolumn - 1
@@ -447,7 +447,8 @@ Partial Public Class Form1
     ''' With no rows, the patient globals and labels keep their previous values.
     ''' </summary>
     Private Sub dgPatient_SelectionChanged()
-        If dgPatient.RowCount <= 0 Then Exit Sub
+        ' While the grid is bound anew, Mono raises SelectionChanged with rows but no current row.
+        If dgPatient.RowCount <= 0 OrElse dgPatient.CurrentRow Is Nothing Then Exit Sub
         Dim i As Integer
         Dim nums As Integer
         i = -1

@@ -549,13 +549,15 @@ Public Class clsPublic
     End Function
     ''' <summary>
     ''' Row headers are numbered from 1. Returns the row count, or -1 after showing the error.
+    ''' values fill the "?" marks of strSql in order.
     ''' </summary>
-    Function iniDataGridView(ByVal GridView As DataGridView, ByVal strSql As String, ByVal tableName As String) As Integer
+    Function iniDataGridView(ByVal GridView As DataGridView, ByVal strSql As String, ByVal tableName As String, ByVal ParamArray values() As Object) As Integer
         Try
             ds = New DataSet()
             ds.Clear()
             Dim pRow As Integer
-            oleDbAdp = New OleDbDataAdapter(strSql, oleDbConnection1)
+            oleDbAdp = New OleDbDataAdapter()
+            oleDbAdp.SelectCommand = CreateParamCommand(oleDbConnection1, strSql, values)
             oleDbAdp.Fill(ds, tableName)
             GridView.DataSource = ds.Tables(0)
 
@@ -627,7 +629,7 @@ Public Class clsPublic
     ''' <summary>
     ''' Exceptions are not caught here and reach the caller.
     ''' </summary>
-    Private Function ParamExecuteNonQuery(ByVal cnn1 As OleDbConnection, ByVal strSql As String, ByVal ParamArray values() As Object) As Integer
+    Public Function ParamExecuteNonQuery(ByVal cnn1 As OleDbConnection, ByVal strSql As String, ByVal ParamArray values() As Object) As Integer
         Return CreateParamCommand(cnn1, strSql, values).ExecuteNonQuery()
     End Function
 

@@ -176,7 +176,8 @@ Public Class frmDepartment
 
     Private Sub dgDepart_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgDepart.SelectionChanged
         txtStatue(False, False)
-        If dgDepart.RowCount <= 0 Then
+        ' While the grid is bound anew, Mono raises SelectionChanged with rows but no current row.
+        If dgDepart.RowCount <= 0 OrElse dgDepart.CurrentRow Is Nothing Then
             Return
         End If
         Dim ncurRow As Integer = Me.dgDepart.CurrentRow.Index

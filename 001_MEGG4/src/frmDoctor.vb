@@ -17,13 +17,12 @@ Public Class frmDoctor
 
     End Sub
     ''' <summary>
-    ''' Fills the search-column list with the column names of the query result. Names are read only
-    ''' when at least one row comes back, so an empty person table leaves the list empty and every
-    ''' search asks for a keyword column.
+    ''' Fills the search-column list with the column names of the query result.
     ''' </summary>
     Private Sub iniCmbWord(ByVal strsql As String, ByVal cmb As ComboBox)
         oleDbReader = instclsPublic.DataReader(oleDbConnection1, strsql)
-        If oleDbReader.Read Then
+        ' The names come with the reader, rows or not, so an empty person table lists them too.
+        If oleDbReader.FieldCount > 0 Then
             Dim ncolumn As Integer = oleDbReader.FieldCount
             For i As Integer = 0 To ncolumn - 1
                 cmb.Items.Add(oleDbReader.GetName(i).ToString)
@@ -64,7 +63,8 @@ Public Class frmDoctor
 
     Private Sub dgDoctor_SelectionChanged(sender As Object, e As EventArgs) Handles dgDoctor.SelectionChanged
         txtStatue(False, False)
-        If dgDoctor.RowCount <= 0 Then Return
+        ' While the grid is bound anew, Mono raises SelectionChanged with rows but no current row.
+        If dgDoctor.RowCount <= 0 OrElse dgDoctor.CurrentRow Is Nothing Then Return
         ' Columns 0 to 6 are read by position, so the person table must keep the order ID, name,
         ' role, phone, address, workplace, notes.
         Dim nrow As Integer = dgDoctor.CurrentRow.Index

@@ -116,10 +116,8 @@ Public Class frmPatient
 
     Private Sub iniCmbWord(ByVal strsql As String, ByVal cmb As ComboBox)
         oleDbReader = instclsPublic.DataReader(oleDbConnection1, strsql)
-        'oleDbReader.Read读取行 判读是否有记录
-        If (oleDbReader.Read()) Then
-            ' Field names are taken from the first row read. When patient has no rows, the keyword
-            ' list stays empty.
+        ' The column names come with the reader, rows or not, so an empty table lists them too.
+        If oleDbReader.FieldCount > 0 Then
             Dim iFieldcount As Integer = oleDbReader.FieldCount
             For i As Integer = 0 To iFieldcount - 1
                 cmb.Items.Add(oleDbReader.GetName(i).ToString())
@@ -410,7 +408,8 @@ Public Class frmPatient
         Dim strMainState As String = ""
         Call txtStatue(False, False)
 
-        If dgPatient.RowCount <= 0 Then
+        ' While the grid is bound anew, Mono raises SelectionChanged with rows but no current row.
+        If dgPatient.RowCount <= 0 OrElse dgPatient.CurrentRow Is Nothing Then
             Return
         End If
         Dim Isrow As Integer = dgPatient.CurrentRow.Index
