@@ -59,7 +59,9 @@ Public Class UiDriver
                 seen.Add(f)
                 Dim act = OnForm(kind.Name)
                 OnForm.Remove(kind.Name)
-                act(f)
+                ' Run from the message queue, not inside this tick: the timer does not tick again
+                ' while its handler runs, so a message box the handler opens would never close.
+                f.BeginInvoke(act, f)
             End If
         Next
     End Sub
