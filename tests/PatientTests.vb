@@ -1,3 +1,4 @@
+Imports System.Data
 Imports System.Windows.Forms
 Imports MEGG_4
 
@@ -53,6 +54,115 @@ Public Class PatientTests
         Dim rows = TestDb.Rows("select 病人编号,年龄,联系方式,出生年月 from patient")
         Assert.Equal(1, rows.Count)
         Assert.Equal({"P001", age, "13900000000", "19810315"}, rows(0).ItemArray)
-        Assert.Contains("您要删除该条信息吗？删除后无法恢复!", UiDriver.Messages)
+        Assert.Equal({"您要删除该条信息吗？删除后无法恢复!"}, UiDriver.Messages.Where(Function(m) m <> "胃电图检测文件双击打开关联成功！").ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub RefusesMissingRequiredFieldsABadBirthDateAndAnUnderageMarriage()
+        Using p As New frmPatient()
+            p.Show()
+            Fill(p, "P001", "", "男", "")
+            p.btnSave.PerformClick()
+            Fill(p, "P001", "张三", "男", "19811340")
+            p.btnSave.PerformClick()
+            Fill(p, "P001", "张三", "男", "")
+            p.txtAge.Text = "18"
+            p.cmbMariage.Text = "已婚"
+            p.btnSave.PerformClick()
+            UiDriver.Pump(200)
+        End Using
+        Assert.Equal({"带*号的项必须填写项，请输入", "请输入有效的出生年月日期格式", "当前年龄未达到法定已婚年龄，请重新选择婚姻状况"}, UiDriver.Messages.ToArray())
+        Assert.Equal(0, TestDb.Rows("select * from patient").Count)
+    End Sub
+
+    <Fact>
+    Public Sub RefusesAnIdThatExists()
+        TestDb.AddPatient("P001", "张三")
+        Using p As New frmPatient()
+            p.Show()
+            Fill(p, "P001", "李四", "女", "")
+            p.btnSave.PerformClick()
+            UiDriver.Pump(200)
+        End Using
+        Assert.Equal({"该病人编号已经存在,请重新输入!"}, UiDriver.Messages.ToArray())
+        Assert.Equal("张三", TestDb.Rows("select 病人名称 from patient").Cast(Of DataRow).Single()(0))
+    End Sub
+
+    <Fact>
+    Public Sub RefusesToDeleteAPatientWithStudies()
+        TestDb.AddPatient("P001", "张三")
+        TestDb.AddStudy("P001", "20261201-1")
+        Using p As New frmPatient()
+            p.Show()
+            p.btnDelete.PerformClick()
+            UiDriver.Pump(200)
+        End Using
+        Assert.Equal({"该病人信息已经做过检测,不允许删除!"}, UiDriver.Messages.ToArray())
+        Assert.Equal(1, TestDb.Rows("select * from patient").Count)
+    End Sub
+
+    <Fact>
+    Public Sub AddsChangesAndDeletesDepartmentsThatThePatientListsOffer()
+        Dim listed As New List(Of String)
+        UiDriver.OnForm("frmDepartment") =
+            Sub(f)
+                Dim d = CType(f, frmDepartment)
+                d.btnAdd.PerformClick()
+                d.txtName.Text = "消化科"
+                d.ckbApply.Checked = True
+                d.btnSave.PerformClick()
+                d.btnAdd.PerformClick()
+                d.txtName.Text = "胃肠外科"
+                d.ckbExcute.Checked = True
+                d.btnSave.PerformClick()
+                d.btnAdd.PerformClick()
+                d.txtName.Text = "老年科"
+                d.ckbApply.Checked = True
+                d.btnSave.PerformClick()
+
+                d.dgDepart.CurrentCell = d.dgDepart(1, 2)
+                d.btnModify.PerformClick()
+                d.txtName.Text = "消化内科"
+                d.ckbExcute.Checked = True
+                d.btnSave.PerformClick()
+                d.dgDepart.CurrentCell = d.dgDepart(1, 0)
+                d.btnDelete.PerformClick()
+                d.btnClose.PerformClick()
+            End Sub
+        Using p As New frmPatient()
+            p.Show()
+            p.btnAdd.PerformClick()
+            p.btnAddDepart.PerformClick()
+            p.txtSHENGQING.DroppedDown = True
+            p.txtZHIXING.DroppedDown = True
+            listed.Add(String.Join(",", p.txtSHENGQING.Items.Cast(Of Object)))
+            listed.Add(String.Join(",", p.txtZHIXING.Items.Cast(Of Object)))
+        End Using
+        Assert.Equal({",消化内科", ",胃肠外科,消化内科"}, listed.ToArray())
+        Assert.Equal({"确实要删除该条科室信息吗？"}, UiDriver.Messages.ToArray())
+        Assert.Equal(2, TestDb.Rows("select * from Department").Count)
+    End Sub
+
+    <Fact>
+    Public Sub RefusesADepartmentWithoutTypeATakenNameAndDeletingOneInUse()
+        Using d As New frmDepartment()
+            d.Show()
+            d.btnAdd.PerformClick()
+            d.txtName.Text = "消化内科"
+            d.btnSave.PerformClick()
+            d.ckbApply.Checked = True
+            d.btnSave.PerformClick()
+            d.btnAdd.PerformClick()
+            d.txtName.Text = "消化内科"
+            d.ckbApply.Checked = True
+            d.btnSave.PerformClick()
+            TestDb.AddPatient("P001", "张三")
+            TestDb.Exec("update patient set 申请科室=?", "消化内科")
+            d.dgDepart.CurrentCell = d.dgDepart(1, 0)
+            d.btnDelete.PerformClick()
+            UiDriver.Pump(200)
+        End Using
+        Assert.Equal({"带*号的项必须填写项，请输入", "该科室名称已经存在,请重新输入!", "该科室名称已经在患者信息中使用,不允许删除!"}, UiDriver.Messages.ToArray())
+        Assert.Equal(1, TestDb.Rows("select * from Department").Count)
     End Sub
 End Class
