@@ -47,6 +47,7 @@ Public Class PatientTests
         Using main As New Form1()
             main.Show()
             main.tspbtnNew.PerformClick()
+            Assert.True(main.Enabled)
             Assert.Equal({age, "1 P002"}, shown.ToArray())
             Assert.Equal(1, main.dgPatient.RowCount)
             Assert.Equal("张三", main.dgPatient(1, 0).Value)

@@ -131,7 +131,8 @@ Public Class frmPatient
     End Sub
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
-        Me.Dispose()
+        ' Close, not Dispose: under Mono a dialog disposed in its own loop leaves its owner disabled.
+        Me.Close()
     End Sub
     Private Sub btnCheck_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCheck.Click
         Dim sqlstr As String = ""
