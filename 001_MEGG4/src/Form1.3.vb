@@ -538,6 +538,24 @@ Partial Public Class Form1
 
     End Function
 
+    ''' <summary>
+    ''' Every second, while no recorder is linked, looks for one; the status label and btab follow.
+    ''' A linked recorder is left alone: LinkDevice would reset it, and a recording would lose its
+    ''' samples.
+    ''' </summary>
+    Private Sub tmLink_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmLink.Tick
+        If LinkDeviceOK = False Then
+            btab = LinkDevice()
+        Else
+            btab = True
+        End If
+        If btab = False Then
+            tspDevice_statue.Text = "设备连接失败!"
+        Else
+            tspDevice_statue.Text = "设备工作正常!"
+        End If
+    End Sub
+
     Private Sub tspNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tspNew.Click
         tspbtnNew_Click(Nothing, Nothing)
     End Sub

@@ -30,9 +30,11 @@ Module Module1
 
     Public fz As Single = 10
     ''' <summary>
-    ''' VB array sizes are upper bounds, so (3) gives 4 elements, matching channels = 4.
+    ''' VB array sizes are upper bounds, so (3) gives 4 elements, matching channels = 4. Live samples
+    ''' are divided by it, so it starts at 3500, the amplification the file reader takes when a file
+    ''' stores none.
     ''' </summary>
-    Public channel_apm() As Integer = New Integer(3) {}
+    Public channel_apm() As Integer = New Integer(3) {3500, 3500, 3500, 3500}
 
 
     ''''''''''''''''''''''''''''''''''''''''''''''''''''''''

@@ -400,9 +400,11 @@ Partial Public Class frmAcquisition
 
                     bViewSigal = False '调试用
 
-                    ' The device is polled every 100 ms.
+                    ' The device is polled every 100 ms; TimeView moves the samples to DisplayData
+                    ' and draws them.
                     TimeAcquisition.Enabled = True
                     TimeAcquisition.Interval = 100
+                    TimeView.Enabled = True
                     bViewRun = True
                     tspbtnStart.Enabled = False
                     tspbtnOpen.Enabled = False
