@@ -186,7 +186,9 @@ Partial Public Class frmAcquisition
             '''波幅检测判断电极脱离提示
             StrErrorNum = CheckWaveError()
             If bShowingWaveError = False And StrErrorNum <> "" Then
-                ShowingWaveError(StrErrorNum)
+                ' Shown once this tick has returned: a timer does not tick while its own Tick
+                ' handler waits on a message box, so the recording would stall behind the warning.
+                Me.BeginInvoke(New Action(Of Object)(AddressOf ShowingWaveError), StrErrorNum)
             End If
 
             ' Meal lengths are refreshed before saving so the file carries the current split.
