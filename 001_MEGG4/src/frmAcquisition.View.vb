@@ -92,6 +92,9 @@ Partial Public Class frmAcquisition
         Else
             bViewSigal = False
             ButtonVisible(False)
+            PatientInformation.Text = "| 病人编号：" & p_ID & "  病人姓名：" & p_name
+            ' A hardware test (开始诊断) records at once and ends itself after CollectionTime.
+            If Stability_Start = True Or Frequency_Start = True Then tspbtnActiveX(tspbtnStart)
         End If
     End Sub
 
