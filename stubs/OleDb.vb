@@ -67,7 +67,9 @@ Public Class OleDbConnection
         If create And Not IO.File.Exists(schema) Then
             Throw New OleDbException("Could not find file '" & file & "'.", Nothing)
         End If
-        Sqlite = New SqliteConnection("Data Source=" & file)
+        ' Jet lets a connection write while a reader of another one is still open (the program
+        ' leaves some open); SQLite does so in WAL mode.
+        Sqlite = New SqliteConnection("Data Source=" & file & ";Journal Mode=WAL")
         OleDbException.Wrap(Function()
                                 Sqlite.Open()
                                 If create Then
