@@ -144,6 +144,14 @@ Public Class frmDiagnoseReport
 
         DataGridView1.DataSource = TimeTable '为DataGrid 控件赋值 
 
+        ' Before any analysis myArr and myArr2 hold Nothing, which the non-null columns refuse:
+        ' such a cell stays empty.
+        For i As Integer = 0 To 3
+            For j As Integer = 0 To 7
+                If myArr(i, j) Is Nothing Then myArr(i, j) = ""
+                If myArr2(i, j) Is Nothing Then myArr2(i, j) = ""
+            Next
+        Next
         Dim TimeRows1 As DataRow = TimeTable.NewRow() '定义新行 
 
         ' myArr holds before-meal values and myArr2 after-meal values, indexed as (channel 0–3,
@@ -289,29 +297,28 @@ Public Class frmDiagnoseReport
         TimeRows = TimeTable.NewRow()
         TimeRows("参数名称") = "RP"
         TimeRows("1通道餐前") = ""
-        If AnalyseChannel(0) Then
+        If AnalyseChannel(0) And BeforeEat_ds(0) <> 0 Then
             ' RP is after-meal peak power over before-meal peak power, rounded to two decimals.
             ' For example, 12.5 / 5.0 = 2.5, times 100 is 250, CLng gives 250, and divided by 100
-            ' the result is 2.5. A before-meal power of 0 gives a non-finite quotient that CLng
-            ' cannot convert, so this needs a nonzero peak in the channel.
+            ' the result is 2.5. A channel without a before-meal peak (nothing analysed) shows no RP.
             TimeRows("1通道餐后") = CStr(CLng(AfterEat_ds(0) / BeforeEat_ds(0) * 100) / 100)
         Else
             TimeRows("1通道餐后") = ""
         End If
         TimeRows("2通道餐前") = ""
-        If AnalyseChannel(1) Then
+        If AnalyseChannel(1) And BeforeEat_ds(1) <> 0 Then
             TimeRows("2通道餐后") = CStr(CLng(AfterEat_ds(1) / BeforeEat_ds(1) * 100) / 100)
         Else
             TimeRows("2通道餐后") = ""
         End If
         TimeRows("3通道餐前") = ""
-        If AnalyseChannel(2) Then
+        If AnalyseChannel(2) And BeforeEat_ds(2) <> 0 Then
             TimeRows("3通道餐后") = CStr(CLng(AfterEat_ds(2) / BeforeEat_ds(2) * 100) / 100)
         Else
             TimeRows("3通道餐后") = ""
         End If
         TimeRows("4通道餐前") = ""
-        If AnalyseChannel(3) Then
+        If AnalyseChannel(3) And BeforeEat_ds(3) <> 0 Then
             TimeRows("4通道餐后") = CStr(CLng(AfterEat_ds(3) / BeforeEat_ds(3) * 100) / 100)
         Else
             TimeRows("4通道餐后") = ""

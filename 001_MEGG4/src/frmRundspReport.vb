@@ -38,10 +38,9 @@ Partial Public Class frmRundspReport
         document.SetParameterValue("DP1", BeforeEat_ds(0))
 
         ' The \ operator converts its operands to Long first, so this rounds the after/before
-        ' power ratio to two decimals: 1.72835 * 100 = 172.835 becomes 173, then 1.73. It runs
-        ' even without after-meal data, and a zero before-meal power makes the Long conversion
-        ' overflow.
-        RP(0) = (AfterEat_ds(0) / BeforeEat_ds(0) * 100 \ 1) / 100
+        ' power ratio to two decimals: 1.72835 * 100 = 172.835 becomes 173, then 1.73. A channel
+        ' without a before-meal power (not analysed) gets 0, which the reports show as no value.
+        If BeforeEat_ds(0) <> 0 Then RP(0) = (AfterEat_ds(0) / BeforeEat_ds(0) * 100 \ 1) / 100 Else RP(0) = 0
         ' The ratio is shown only when after-meal data exists; otherwise the cell gets a single
         ' space.
         If AfterEatDataIndex > 0 Then
@@ -62,7 +61,7 @@ Partial Public Class frmRundspReport
         document.SetParameterValue("DF2", BeforeEat_cpm(1))
         document.SetParameterValue("DP2", BeforeEat_ds(1))
 
-        RP(1) = (AfterEat_ds(1) / BeforeEat_ds(1) * 100 \ 1) / 100
+        If BeforeEat_ds(1) <> 0 Then RP(1) = (AfterEat_ds(1) / BeforeEat_ds(1) * 100 \ 1) / 100 Else RP(1) = 0
         If AfterEatDataIndex > 0 Then
             document.SetParameterValue("RP2", CStr(RP(1)))
         Else
@@ -82,7 +81,7 @@ Partial Public Class frmRundspReport
         document.SetParameterValue("DF3", BeforeEat_cpm(2))
         document.SetParameterValue("DP3", BeforeEat_ds(2))
 
-        RP(2) = (AfterEat_ds(2) / BeforeEat_ds(2) * 100 \ 1) / 100
+        If BeforeEat_ds(2) <> 0 Then RP(2) = (AfterEat_ds(2) / BeforeEat_ds(2) * 100 \ 1) / 100 Else RP(2) = 0
         If AfterEatDataIndex > 0 Then
             document.SetParameterValue("RP3", CStr(RP(2)))
         Else
@@ -102,7 +101,7 @@ Partial Public Class frmRundspReport
         document.SetParameterValue("DF4", BeforeEat_cpm(3))
         document.SetParameterValue("DP4", BeforeEat_ds(3))
 
-        RP(3) = (AfterEat_ds(3) / BeforeEat_ds(3) * 100 \ 1) / 100
+        If BeforeEat_ds(3) <> 0 Then RP(3) = (AfterEat_ds(3) / BeforeEat_ds(3) * 100 \ 1) / 100 Else RP(3) = 0
         If AfterEatDataIndex > 0 Then
             document.SetParameterValue("RP4", CStr(RP(3)))
         Else
