@@ -39,7 +39,7 @@ Partial Public Class frmRundspReport
 
         ' The \ operator converts its operands to Long first, so this rounds the after/before
         ' power ratio to two decimals: 1.72835 * 100 = 172.835 becomes 173, then 1.73. A channel
-        ' without a before-meal power (not analysed) gets 0.
+        ' without a before-meal power (not analysed) gets 0, which the reports show as no value.
         If BeforeEat_ds(0) <> 0 Then RP(0) = (AfterEat_ds(0) / BeforeEat_ds(0) * 100 \ 1) / 100 Else RP(0) = 0
         ' The ratio is shown only when after-meal data exists; otherwise the cell gets a single
         ' space.
