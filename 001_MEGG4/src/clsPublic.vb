@@ -1124,7 +1124,7 @@ Public Class clsPublic
     End Function
 
     ''' <summary>
-    ''' Writes one line per sample with the four channel values separated by tabs.
+    ''' Writes one line per sample with the four filtered channel values (pSignal) separated by tabs.
     ''' </summary>
     Public Function FilterDataInputTxt(ByVal File_Name As String) As Boolean
         Dim Output_stream As StreamWriter
@@ -1147,9 +1147,9 @@ Public Class clsPublic
                     Dim t As String
                     Dim k As Integer
                     For k = 0 To r_DisplayDataIndex - 1
-                        t = r_DisplayData(0, k).ToString + vbTab + r_DisplayData(1, k).ToString _
-                        + vbTab + r_DisplayData(2, k).ToString + vbTab + _
-                        r_DisplayData(3, k).ToString
+                        t = pSignal(0, k).ToString + vbTab + pSignal(1, k).ToString _
+                        + vbTab + pSignal(2, k).ToString + vbTab + _
+                        pSignal(3, k).ToString
                         Output_stream.WriteLine(t)
                     Next
                 End If
