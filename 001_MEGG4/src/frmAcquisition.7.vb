@@ -130,8 +130,9 @@ Partial Public Class frmAcquisition
         e1 = e.Graphics
 
         ' The image is written to disk and read back; img is disposed right after scaling so the
-        ' file is not left locked for the next page.
-        Dim path As String = Application.StartupPath & "\aa.jpg"
+        ' file is not left locked for the next page. Image.Save hands its path to GDI+ as it
+        ' stands, so the paths here use "/", which Windows takes as well.
+        Dim path As String = Application.StartupPath & "/aa.jpg"
         bmp.Save(path)
         Dim img As Image = Image.FromFile(path)
         ' Scaled to the margin area less 10 pixels each way. For example, 650 by 900 margins give
@@ -139,7 +140,7 @@ Partial Public Class frmAcquisition
         Dim printBmp As Bitmap = New Bitmap(img, e.MarginBounds.Width - 10, e.MarginBounds.Height - 10)
         img.Dispose()
 
-        PicStr = Application.StartupPath & "\bmp001.jpg"
+        PicStr = Application.StartupPath & "/bmp001.jpg"
         printBmp.Save(PicStr, System.Drawing.Imaging.ImageFormat.Jpeg)
         Dim picgit As Image = New Bitmap(PicStr)
         e1.DrawImage(picgit, 10, 10)
