@@ -209,7 +209,7 @@ Public Class RecordingTests
         Assert.Equal({"硬件诊断数据导出成功！"}, UiDriver.Messages.ToArray())
         Dim lines = File.ReadAllLines(txt)
         Assert.Equal(r_DisplayDataIndex, lines.Length)
-        Assert.Equal(r_DisplayData(2, 5).ToString(), lines(5).Split(ControlChars.Tab)(2))
+        Assert.Equal(pSignal(2, 5).ToString(), lines(5).Split(ControlChars.Tab)(2))
         result.Close()
     End Sub
 
