@@ -77,11 +77,11 @@ Public Class PatientTests
     End Sub
 
     <Fact>
-    Public Sub RefusesAnIdThatExists()
+    Public Sub RefusesAnIdThatExistsWhateverItsCase()
         TestDb.AddPatient("P001", "张三")
         Using p As New frmPatient()
             p.Show()
-            Fill(p, "P001", "李四", "女", "")
+            Fill(p, "p001", "李四", "女", "")
             p.btnSave.PerformClick()
             UiDriver.Pump(200)
         End Using

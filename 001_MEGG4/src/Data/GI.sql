@@ -2,9 +2,11 @@
 -- GI.mdb from this file when GI.mdb is missing. Columns are in the order that "select *" readers
 -- take them by position; the types are those the program's own DDL uses (Form1.3.vb, frmPatient.vb):
 -- varchar and ntext read back as String, date as DateTime, bit as Boolean, longbinary as Byte().
+-- Jet compares text without regard to case; the keys that typed text is checked against for
+-- duplicates (patient and doctor numbers, department names) are declared so here too.
 
 create table patient (
-    病人编号 varchar(50) primary key,
+    病人编号 varchar(50) collate nocase primary key,
     病人名称 varchar(50),
     性别 varchar(10),
     年龄 varchar(50),
@@ -28,7 +30,7 @@ create table patient (
 );
 
 create table person (
-    医生编号 varchar(50) primary key,
+    医生编号 varchar(50) collate nocase primary key,
     医生姓名 varchar(50),
     职务 varchar(50),
     联系方式 varchar(50),
@@ -37,7 +39,7 @@ create table person (
     备注 varchar(255)
 );
 
-create table Department (科室编号 VARCHAR(50) PRIMARY KEY, 科室名称 VARCHAR(50), 是否申请科室 BIT, 是否执行科室 BIT, 备注 VARCHAR(200));
+create table Department (科室编号 VARCHAR(50) PRIMARY KEY, 科室名称 VARCHAR(50) COLLATE NOCASE, 是否申请科室 BIT, 是否执行科室 BIT, 备注 VARCHAR(200));
 
 create table study (
     病人编号 varchar(50),
