@@ -137,18 +137,19 @@ Public Class MainWindowTests
                 m.Close()
                 done = True
             End Sub
-        Dim main = Global.MEGG_4.My.MyProject.Forms.Form1
-        main.Show()
-        main.初始化ToolStripMenuItem.PerformClick()
-        Dim until = DateTime.Now.AddSeconds(10)
-        Do Until done OrElse DateTime.Now > until
-            UiDriver.Pump(50)
-        Loop
+        ' frmDataBaseManage refreshes the main window that My.Forms holds.
+        Using main = Global.MEGG_4.My.MyProject.Forms.Form1
+            main.Show()
+            main.初始化ToolStripMenuItem.PerformClick()
+            Dim until = DateTime.Now.AddSeconds(10)
+            Do Until done OrElse DateTime.Now > until
+                UiDriver.Pump(50)
+            Loop
+            Assert.Equal(2, main.dgPatient.RowCount)
+        End Using
         Assert.Equal({3, 2, 1, 2, 0}, steps.ToArray())
         Assert.Equal({"P001", "P003"}, TestDb.Rows("select 病人编号 from patient order by 病人编号").Cast(Of DataRow).Select(Function(r) r(0)).ToArray())
         Assert.Equal(0, TestDb.Rows("select * from person").Count)
-        Assert.Equal(2, main.dgPatient.RowCount)
-        main.Dispose()
         Assert.Equal({"密码错误，请重新输入!", "您要删除该条信息吗？删除后无法恢复!", "您要删除所有信息吗？删除后无法恢复!"}, UiDriver.Messages.Where(Function(m) m <> "胃电图检测文件双击打开关联成功！").ToArray())
     End Sub
 End Class
