@@ -205,19 +205,24 @@ Public Class frmDsp
             ' after curve only past 1200 after-meal samples, so the before curve stands in.
             If fds_a Is Nothing Or f_after Is Nothing Then
                 fds_a = fds_b
-                f_after = f
             End If
+            ' The frequencies passed are those of the chosen range (half the spectrum spans 30
+            ' cpm), so the curve spans the plot; both spectra share that grid. The dB scale
+            ' follows the values shown.
+            Dim nShown As Integer = Math.Min(Math.Min(fds_b.Length, fds_a.Length) \ 2, CInt(Math.Floor(fds_b.Length / 2 / 30 * CSng(tspCmbHz.Text))) + 1)
+            Dim fShown(nShown - 1) As Single
+            Array.Copy(f, fShown, nShown)
             Dim y_max As Single = Single.MinValue
             Dim y_min As Single = Single.MaxValue
-            For i As Integer = 0 To fds_b.Length \ 2 - 1
-                y_max = Math.Max(y_max, Math.Max(fds_b(i), fds_a(Math.Min(i, fds_a.Length - 1))))
-                y_min = Math.Min(y_min, Math.Min(fds_b(i), fds_a(Math.Min(i, fds_a.Length - 1))))
+            For i As Integer = 0 To nShown - 1
+                y_max = Math.Max(y_max, Math.Max(fds_b(i), fds_a(i)))
+                y_min = Math.Min(y_min, Math.Min(fds_b(i), fds_a(i)))
             Next
             Dim px As Integer = x + iPictureEdgeSpace + (ch Mod 2) * (iPictureWidth + iPictureSpace)
             Dim py As Integer = y + iPictureEdgeSpace + (ch \ 2) * (iPictureHight + iPictureSpace)
             If bxy Then gg.DrawRectangle(Pens.Gray, px, py, iPictureWidth, iPictureHight)
             DrawXY2021(px, py, iPictureWidth, iPictureHight, y_max, y_min)
-            DrawLine_wave2021(ch, px, py, iPictureWidth, iPictureHight, y_max, y_min, f, f_after, fds_b, fds_a)
+            DrawLine_wave2021(ch, px, py, iPictureWidth, iPictureHight, y_max, y_min, fShown, fShown, fds_b, fds_a)
         Next ch
     End Sub
     Private Sub DrawXY2021(ByVal x_start As Integer, ByVal y_start As Integer, ByVal x_width As Integer, ByVal y_height As Integer, ByVal y_max As Single, ByVal y_min As Single)
