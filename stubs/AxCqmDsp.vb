@@ -9,6 +9,14 @@ Namespace AxCqmDsp32
 
         Private m_OcxState As AxHost.State
 
+        ''' <summary>
+        ''' The control only computes, so it shows nothing at run time: the Designers place it over
+        ''' the dominant-frequency panel and the spectra, which it would otherwise hide.
+        ''' </summary>
+        Public Sub New()
+            Visible = False
+        End Sub
+
         ''' <summary>The saved control state the Designer passes from its resources; Nothing is fine.</summary>
         Public Property OcxState() As AxHost.State
             Get
