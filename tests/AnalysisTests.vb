@@ -188,9 +188,9 @@ Public Class AnalysisTests
         Dim before, after As Double
         Try
             View(Sines({3, 60, 3, 3}, {3, 60, 3, 3}, 3000, 3000), 3000, Sub(viewer)
-                                                                              viewer.tspbtnFIR.PerformClick()
+                                                                              viewer.滤波ToolStripMenuItem.PerformClick()
                                                                               before = rms(1)
-                                                                              InDialog(viewer.tspbtnFirSet, "frmFIRParameter", Sub(f)
+                                                                              InDialog(viewer.参数设置ToolStripMenuItem, "frmFIRParameter", Sub(f)
                                                                                                                                    Dim d = CType(f, frmFIRParameter)
                                                                                                                                    d.txtFirOrder.Text = "40"
                                                                                                                                    d.txtWl.Text = "2"
