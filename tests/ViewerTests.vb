@@ -10,44 +10,31 @@ Imports MEGG_4
 Public Class ViewerTests
     Private Shared ReadOnly FileDat As String = Path.Combine(Application.StartupPath, "FileDat")
 
+    Public Sub New()
+        TestDb.Fresh()
+        UiDriver.Start()
+    End Sub
+
     ''' <summary>A patient with one study whose recording lies in FileDat; returns the patient number.</summary>
     Private Function NewStudy(ByVal samples(,) As Single, ByVal beforeMeal As Integer) As String
         Dim id = "V" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim fileName = id & "-张三-20261201-1.egg"
         Directory.CreateDirectory(FileDat)
         EggFile.Write(Path.Combine(FileDat, fileName), id, "张三", samples, "Version 1.3.0.3", beforeMeal)
-        Command("insert into patient (病人编号,病人名称,性别,年龄) values (?,?,?,?)", id, "张三", "男", "40").ExecuteNonQuery()
-        Command("insert into study (病人编号,操作编号,操作类型,数据路径,医生,操作者,日期,分析,打印) values (?,?,?,?,?,?,?,?,?)",
-                id, id & "-1", "胃电图检测", fileName, "", "", "2026-12-01", "否", "否").ExecuteNonQuery()
+        TestDb.AddPatient(id, "张三")
+        TestDb.Exec("insert into study (病人编号,操作编号,操作类型,数据路径,医生,操作者,日期,分析,打印) values(?,?,'胃电图检测',?,'','','2026-12-01','否','否')", id, id & "-1", fileName)
         Return id
     End Function
 
-    Private Shared Function Command(ByVal sql As String, ByVal ParamArray values() As Object) As OleDbCommand
-        Dim cn As New OleDbConnection(strConnAccess)
-        cn.Open()
-        Dim cmd As New OleDbCommand(sql) With {.Connection = cn}
-        For Each v In values
-            cmd.Parameters.AddWithValue("?", v)
-        Next
-        Return cmd
-    End Function
-
     ''' <summary>Column 0 of each row a query gives, as text.</summary>
-    Private Shared Function Rows(ByVal sql As String, ByVal ParamArray values() As Object) As List(Of String)
-        Dim found As New List(Of String)
-        Dim r = Command(sql, values).ExecuteReader()
-        While r.Read()
-            found.Add(r.GetValue(0).ToString())
-        End While
-        r.Close()
-        Return found
+    Private Shared Function Rows(ByVal sql As String, ByVal ParamArray values() As Object) As String()
+        Return TestDb.Rows(sql, values).Cast(Of Data.DataRow)().Select(Function(r) r(0).ToString()).ToArray()
     End Function
 
     ''' <summary>Shows the main window and, when id is given, selects that patient's first study.</summary>
     Private Function MainWindow(Optional ByVal id As String = Nothing) As Form1
         ' Form1 as the program's default instance, which its other windows refer to.
-        Dim forms = GetType(Form1).Assembly.GetType("MEGG_4.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
-        Dim f = CType(forms.GetType().GetProperty("Form1").GetValue(forms), Form1)
+        Dim f = Global.MEGG_4.My.MyProject.Forms.Form1
         Directory.CreateDirectory(FileDat)
         f.Show()
         If id IsNot Nothing Then
@@ -116,19 +103,22 @@ Public Class ViewerTests
     End Function
 
     <Fact>
-    Public Sub BrowseButtonShowsTheStudysRecording()
+    Public Sub DoubleClickOnAStudyShowsItsRecording()
         Dim samples = EggFile.Sines(3000, 3, 4, 5, 6)
         Dim id = NewStudy(samples, 1800)
         Dim held(,) As Single = Nothing
-        UiDriver.Start()
-        Browse(id, Sub(v)
-                       Assert.True(bViewSigal)
-                       Assert.True(v.BtPlay.Enabled)
-                       Assert.Equal("| 病人编号：" & id & "  病人姓名：张三", v.PatientInformation.Text)
-                       Assert.Equal(3000, r_DisplayDataIndex)
-                       Assert.Equal(1800, BeforeEatDataIndex)
-                       held = CType(r_DisplayData.Clone(), Single(,))
-                   End Sub)
+        Dim f = MainWindow(id)
+        Dim click As Action = Sub() GetType(DataGridView).GetMethod("OnMouseDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.dgChild, {New MouseEventArgs(MouseButtons.Left, 2, 60, 30, 0)})
+        InViewer(click, Sub(v)
+                            Assert.True(bViewSigal)
+                            Assert.True(v.BtPlay.Enabled)
+                            Assert.Equal("| 病人编号：" & id & "  病人姓名：张三", v.PatientInformation.Text)
+                            Assert.Equal(3000, r_DisplayDataIndex)
+                            Assert.Equal(1800, BeforeEatDataIndex)
+                            Assert.Equal(4, CType(Field(v, "chan_rect"), Drawing.Rectangle()).Count(Function(r) r.Height > 0))
+                            held = CType(r_DisplayData.Clone(), Single(,))
+                        End Sub)
+        f.Close()
         Assert.NotNull(held)
         For i = 0 To 2999
             For c = 0 To 3
@@ -156,7 +146,6 @@ Public Class ViewerTests
         Dim samples = EggFile.Sines(1500, 3, 3, 6, 6)
         EggFile.Write(outside, id, "李四", samples)
         Dim held As Single = 0
-        UiDriver.Start()
         Dim f = MainWindow()
         UiDriver.Files.Enqueue(outside)
         InViewer(AddressOf f.tspOpen.PerformClick, Sub(v)
@@ -167,7 +156,7 @@ Public Class ViewerTests
         f.Close()
         Assert.Equal(samples(2, 700), held)
         Assert.Contains("系统数据库中没有该病人信息，系统已自动添加该病人信息!", UiDriver.Messages)
-        Assert.Equal({"TEMP\" & name}, Rows("select 数据路径 from study where 病人编号=?", "temp-" & id).ToArray())
+        Assert.Equal({"TEMP\" & name}, Rows("select 数据路径 from study where 病人编号=?", "temp-" & id))
         Assert.True(File.Exists(Path.Combine(FileDat, "TEMP", name)))
     End Sub
 
@@ -178,7 +167,6 @@ Public Class ViewerTests
         Dim samples = EggFile.Sines(2500, 4, 5, 6, 7)
         EggFile.Write(other, "X" & id, "王五", samples)
         Dim held(3) As Single
-        UiDriver.Start()
         Browse(id, Sub(v)
                        UiDriver.Files.Enqueue(other)
                        v.tspbtnOpen.PerformClick()
@@ -199,7 +187,6 @@ Public Class ViewerTests
         Dim id = NewStudy(samples, 6000)
         Dim exported = Path.Combine(NewDir(), "part.egg")
         Dim first, last As Integer
-        UiDriver.Start()
         Browse(id, Sub(v)
                        v.NumericX.Value = 3000
                        SelectRegion(v, 200, 1000)
@@ -224,7 +211,6 @@ Public Class ViewerTests
         Dim id = NewStudy(samples, 2000)
         Dim saved = Path.Combine(NewDir(), "cut.egg")
         Dim first, n As Integer
-        UiDriver.Start()
         Browse(id, Sub(v)
                        SelectRegion(v, 300, 700)
                        first = DeleteSingalStartPosition : n = DeleteSingalNumber
@@ -266,7 +252,6 @@ Public Class ViewerTests
         Dim id = NewStudy(samples, 5000)
         Dim saved = Path.Combine(NewDir(), "meal.egg")
         Dim mark As Integer
-        UiDriver.Start()
         Browse(id, Sub(v)
                        GetType(Control).GetMethod("OnMouseEnter", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(v.PictureBox1, {EventArgs.Empty})
                        v.tspMenuInsertFoodmark.PerformClick()
@@ -292,7 +277,6 @@ Public Class ViewerTests
     <Fact>
     Public Sub ZeroLineDragYScaleAndPlayMoveTheView()
         Dim id = NewStudy(EggFile.Sines(5000, 3, 4, 5, 6), 5000)
-        UiDriver.Start()
         Browse(id, Sub(v)
                        GetType(Control).GetMethod("OnMouseEnter", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(v.PictureBox1, {EventArgs.Empty})
                        UiDriver.Pump(300)
@@ -328,7 +312,6 @@ Public Class ViewerTests
         Dim after = Path.Combine(dir, "after.egg")
         EggFile.Write(before, id, "赵六", EggFile.Sines(1300, 3, 3, 3, 3))
         EggFile.Write(after, id, "赵六", EggFile.Sines(1500, 6, 6, 6, 6))
-        UiDriver.Start()
         Dim f = MainWindow()
         ' From the merge window's own message loop, so that its open dialogs are answered.
         UiDriver.OnForm("frmMeggfileMerge") = Sub(m) m.BeginInvoke(New MethodInvoker(
@@ -342,10 +325,10 @@ Public Class ViewerTests
         Dim shown = f.dgChild(3, 0).Value.ToString()
         f.Close()
         Dim paths = Rows("select 数据路径 from study where 病人编号=?", id)
-        Assert.Equal(1, paths.Count)
+        Assert.Equal(1, paths.Length)
         Assert.Equal(paths(0), shown)
         Assert.StartsWith("merge-" & id & "-赵六-", paths(0))
-        Assert.Equal({id}, Rows("select 病人编号 from patient where 病人编号=?", id).ToArray())
+        Assert.Equal({id}, Rows("select 病人编号 from patient where 病人编号=?", id))
         Assert.True(Read(Path.Combine(FileDat, paths(0))))
         Assert.Equal(2800, r_DisplayDataIndex)
         Assert.Equal(1300, BeforeEatDataIndex)
@@ -357,7 +340,6 @@ Public Class ViewerTests
         Dim shortId = NewStudy(EggFile.Sines(1100, 3, 3, 3, 3), 1100)
         Dim id = NewStudy(EggFile.Sines(1500, 3, 3, 3, 3), 1500)
         Dim exported = Path.Combine(NewDir(), "part.egg")
-        UiDriver.Start()
         Browse(shortId, Sub(v) Assert.False(bViewSigal))
         Browse(id, Sub(v)
                        SelectRegion(v, 100, 1200)

@@ -550,13 +550,15 @@ Public Class clsPublic
     End Function
     ''' <summary>
     ''' Row headers are numbered from 1. Returns the row count, or -1 after showing the error.
+    ''' values fill the "?" marks of strSql in order.
     ''' </summary>
-    Function iniDataGridView(ByVal GridView As DataGridView, ByVal strSql As String, ByVal tableName As String) As Integer
+    Function iniDataGridView(ByVal GridView As DataGridView, ByVal strSql As String, ByVal tableName As String, ByVal ParamArray values() As Object) As Integer
         Try
             ds = New DataSet()
             ds.Clear()
             Dim pRow As Integer
-            oleDbAdp = New OleDbDataAdapter(strSql, oleDbConnection1)
+            oleDbAdp = New OleDbDataAdapter()
+            oleDbAdp.SelectCommand = CreateParamCommand(oleDbConnection1, strSql, values)
             oleDbAdp.Fill(ds, tableName)
             GridView.DataSource = ds.Tables(0)
 
@@ -628,7 +630,7 @@ Public Class clsPublic
     ''' <summary>
     ''' Exceptions are not caught here and reach the caller.
     ''' </summary>
-    Private Function ParamExecuteNonQuery(ByVal cnn1 As OleDbConnection, ByVal strSql As String, ByVal ParamArray values() As Object) As Integer
+    Public Function ParamExecuteNonQuery(ByVal cnn1 As OleDbConnection, ByVal strSql As String, ByVal ParamArray values() As Object) As Integer
         Return CreateParamCommand(cnn1, strSql, values).ExecuteNonQuery()
     End Function
 
@@ -1121,7 +1123,7 @@ Public Class clsPublic
     End Function
 
     ''' <summary>
-    ''' Writes one line per sample with the four channel values separated by tabs.
+    ''' Writes one line per sample with the four filtered channel values (pSignal) separated by tabs.
     ''' </summary>
     Public Function FilterDataInputTxt(ByVal File_Name As String) As Boolean
         Dim Output_stream As StreamWriter
@@ -1144,9 +1146,9 @@ Public Class clsPublic
                     Dim t As String
                     Dim k As Integer
                     For k = 0 To r_DisplayDataIndex - 1
-                        t = r_DisplayData(0, k).ToString + vbTab + r_DisplayData(1, k).ToString _
-                        + vbTab + r_DisplayData(2, k).ToString + vbTab + _
-                        r_DisplayData(3, k).ToString
+                        t = pSignal(0, k).ToString + vbTab + pSignal(1, k).ToString _
+                        + vbTab + pSignal(2, k).ToString + vbTab + _
+                        pSignal(3, k).ToString
                         Output_stream.WriteLine(t)
                     Next
                 End If
@@ -2934,8 +2936,8 @@ Public Class clsPublic
                 szSignalRate = ReportResultRead(sType, "餐前")
             End If
 
-            ' Reaching the threshold counts as normal. Below it, any of the three rhythm types
-            ' gives the same abnormal status.
+            ' Reaching the threshold counts as normal. Below it, the largest of the three other
+            ' rhythms is named.
             If (m_normal >= m_NORMALHZ) Then
                 Normal_status = "正常"
 
@@ -2944,11 +2946,11 @@ Public Class clsPublic
                 j = Math.Max(j, m_arrhythima)
 
                 If (m_brady = j) Then
-                    Normal_status = "异常"
+                    Normal_status = "异常（胃动过缓）"
                 ElseIf (m_arrhythima = j) Then
-                    Normal_status = "异常"
+                    Normal_status = "异常（胃节律紊乱）"
                 ElseIf (m_tahcy = j) Then
-                    Normal_status = "异常"
+                    Normal_status = "异常（胃动过速）"
                 End If
             End If
 

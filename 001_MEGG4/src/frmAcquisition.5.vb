@@ -189,6 +189,14 @@ Partial Public Class frmAcquisition
         instfrmElectrodePoint.ShowDialog()
     End Sub
 
+    ''' <summary>
+    ''' Shows or hides the dominant-frequency panel; its timer runs only while the panel shows.
+    ''' </summary>
+    Private Sub tspbtnMaindsp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tspbtnMaindsp.Click
+        Panel2.Visible = Not Panel2.Visible
+        Timer_psd.Enabled = Panel2.Visible
+    End Sub
+
     Private Sub tspbtnDsp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tspbtnDsp.Click
         '功能：实现频谱分析的功能
         '返回值：无
@@ -401,9 +409,11 @@ Partial Public Class frmAcquisition
 
                     bViewSigal = False '调试用
 
-                    ' The device is polled every 100 ms.
+                    ' The device is polled every 100 ms; TimeView moves the samples to DisplayData
+                    ' and draws them.
                     TimeAcquisition.Enabled = True
                     TimeAcquisition.Interval = 100
+                    TimeView.Enabled = True
                     bViewRun = True
                     tspbtnStart.Enabled = False
                     tspbtnOpen.Enabled = False
