@@ -481,6 +481,13 @@ Partial Public Class frmAcquisition
                 ' Recordings of 1200 samples or fewer are neither saved nor recorded in the
                 ' database. At fz = 200 that is 6 s.
                 If DisplayDataIndex > 1200 Then '数据量太小，至少显示1秒，强制采集时间大于6s
+                    ' The meal counts are brought up to date as the autosave does, so the samples
+                    ' since the last autosave belong to the before- or after-meal part.
+                    If BeforeCollectionEnd = False Then
+                        BeforeEatDataIndex = DisplayDataIndex
+                    Else
+                        AfterEatDataIndex = DisplayDataIndex - BeforeEatDataIndex
+                    End If
                     instclsPublic = New clsPublic
                     If instclsPublic.SaveEggFileData(DisplayDataIndex, OpenEggFilePath) Then
                         MessageBox.Show("采集完成！", "信息提示", MessageBoxButtons.OK, MessageBoxIcon.Information)
