@@ -200,7 +200,7 @@ Public Class RecordingTests
         result.TabControl1.SelectedIndex = 1
         result.CheckBox5.Checked = True
         result.Button1.PerformClick()
-        Assert.Equal("第1道合格；" & Chr(13) & "第2道合格；" & Chr(13) & "第3道主频不合格；" & Chr(13) & "第4道主频不合格", Frequency_result)
+        Assert.Equal("第1道合格；" & vbLf & "第2道合格；" & vbLf & "第3道主频不合格；" & vbLf & "第4道主频不合格", Frequency_result)
         Assert.Contains("第4道主频不合格", result.rtbConclusion_cpm.Text)
 
         Dim txt = Path.Combine(Path.GetTempPath(), "selftest-" & Guid.NewGuid().ToString("N") & ".txt")

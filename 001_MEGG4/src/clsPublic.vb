@@ -2123,7 +2123,8 @@ Public Class clsPublic
     Public Function DiagnoseHardwareReport(ByRef szRecoveryRatio_result As String, ByRef szStability_result As String) As Boolean
         '生成新属性输出结果
         If Stability_End Then
-            RecoveryRatio_result = "标准数据长度：" + (CollectionTime * 10).ToString + "；" + vbCr + "实际数据长度：" + r_DisplayDataIndex.ToString + "；" + vbCr + "采样频率：" + RecoveryRatio.ToString
+            ' Lines end in vbLf, as the conclusion's does: a RichTextBox on Mono breaks no line at a lone vbCr.
+            RecoveryRatio_result = "标准数据长度：" + (CollectionTime * 10).ToString + "；" + vbLf + "实际数据长度：" + r_DisplayDataIndex.ToString + "；" + vbLf + "采样频率：" + RecoveryRatio.ToString
             ' The rate passes when it is within 0.2 of 10 samples per unit, matching the standard
             ' length CollectionTime * 10.
             If Math.Abs(RecoveryRatio - 10) > 0.2 Then
@@ -2139,7 +2140,7 @@ Public Class clsPublic
                     Stability_result += "第" & (i + 1).ToString & "道稳定度合格"
                 End If
                 If i <> 3 Then
-                    Stability_result += "；" + vbCr
+                    Stability_result += "；" + vbLf
                 End If
             Next
             szStability_result = Stability_result

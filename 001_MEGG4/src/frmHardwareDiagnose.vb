@@ -200,7 +200,7 @@ Public Class frmHardwareDiagnose
                     End If
                     '分号隔开
                     If i <> 3 Then
-                        Frequency_result = Frequency_result + "；" + Chr(13)
+                        Frequency_result = Frequency_result + "；" + Chr(10)
                     End If
 
                     ' The box is rewritten after each selected channel, so it shows everything
