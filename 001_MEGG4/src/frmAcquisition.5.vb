@@ -479,7 +479,7 @@ Partial Public Class frmAcquisition
                 停止ToolStripMenuItem.Enabled = False
 
                 ' Recordings of 1200 samples or fewer are neither saved nor recorded in the
-                ' database. At fz = 200 that is 6 s.
+                ' database. At fz = 10 that is two minutes.
                 If DisplayDataIndex > 1200 Then '数据量太小，至少显示1秒，强制采集时间大于6s
                     ' The meal counts are brought up to date as the autosave does, so the samples
                     ' since the last autosave belong to the before- or after-meal part.
