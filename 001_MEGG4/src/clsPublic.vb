@@ -549,13 +549,15 @@ Public Class clsPublic
     End Function
     ''' <summary>
     ''' Row headers are numbered from 1. Returns the row count, or -1 after showing the error.
+    ''' values fill the "?" marks of strSql in order.
     ''' </summary>
-    Function iniDataGridView(ByVal GridView As DataGridView, ByVal strSql As String, ByVal tableName As String) As Integer
+    Function iniDataGridView(ByVal GridView As DataGridView, ByVal strSql As String, ByVal tableName As String, ByVal ParamArray values() As Object) As Integer
         Try
             ds = New DataSet()
             ds.Clear()
             Dim pRow As Integer
-            oleDbAdp = New OleDbDataAdapter(strSql, oleDbConnection1)
+            oleDbAdp = New OleDbDataAdapter()
+            oleDbAdp.SelectCommand = CreateParamCommand(oleDbConnection1, strSql, values)
             oleDbAdp.Fill(ds, tableName)
             GridView.DataSource = ds.Tables(0)
 
@@ -627,7 +629,7 @@ Public Class clsPublic
     ''' <summary>
     ''' Exceptions are not caught here and reach the caller.
     ''' </summary>
-    Private Function ParamExecuteNonQuery(ByVal cnn1 As OleDbConnection, ByVal strSql As String, ByVal ParamArray values() As Object) As Integer
+    Public Function ParamExecuteNonQuery(ByVal cnn1 As OleDbConnection, ByVal strSql As String, ByVal ParamArray values() As Object) As Integer
         Return CreateParamCommand(cnn1, strSql, values).ExecuteNonQuery()
     End Function
 
@@ -2936,8 +2938,8 @@ Public Class clsPublic
                 szSignalRate = ReportResultRead(sType, "餐前")
             End If
 
-            ' Reaching the threshold counts as normal. Below it, any of the three rhythm types
-            ' gives the same abnormal status.
+            ' Reaching the threshold counts as normal. Below it, the largest of the three other
+            ' rhythms is named.
             If (m_normal >= m_NORMALHZ) Then
                 Normal_status = "正常"
 
@@ -2946,11 +2948,11 @@ Public Class clsPublic
                 j = Math.Max(j, m_arrhythima)
 
                 If (m_brady = j) Then
-                    Normal_status = "异常"
+                    Normal_status = "异常（胃动过缓）"
                 ElseIf (m_arrhythima = j) Then
-                    Normal_status = "异常"
+                    Normal_status = "异常（胃节律紊乱）"
                 ElseIf (m_tahcy = j) Then
-                    Normal_status = "异常"
+                    Normal_status = "异常（胃动过速）"
                 End If
             End If
 
