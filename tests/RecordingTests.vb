@@ -135,13 +135,9 @@ Public Class RecordingTests
 
         Dim name = id & "-" & p_name & "-" & OptionID & ".egg"
         Dim reader As New clsPublic
-        Dim query As New OleDbCommand("select 操作编号, 数据路径, 操作类型 from study where 病人编号=?") With {.Connection = oleDbConnection1}
-        query.Parameters.AddWithValue("?", id)
-        Dim r = query.ExecuteReader()
-        Assert.True(r.Read())
-        Assert.Equal({OptionID, name, "胃电图检测"}, {r(0).ToString(), r(1).ToString(), r(2).ToString()})
-        Assert.False(r.Read())
-        r.Close()
+        Dim studies = TestDb.Rows("select 操作编号, 数据路径, 操作类型 from study where 病人编号=?", id)
+        Assert.Equal(1, studies.Count)
+        Assert.Equal({OptionID, name, "胃电图检测"}, {studies(0)(0).ToString(), studies(0)(1).ToString(), studies(0)(2).ToString()})
 
         Assert.True(reader.Open_file_Filter(Path.Combine(Application.StartupPath, "FileDat", "AutoSaveFile.egg")))
         Dim autosaved = r_DisplayDataIndex
@@ -224,14 +220,10 @@ Public Class RecordingTests
             Unlink()
             Assert.True(main.LinkDevice())
         End Using
-        Assert.True(New clsPublic().LinkAccess())
-        Dim cmd As New OleDbCommand("insert into patient (病人编号,病人名称,性别,年龄,身高,体重,出生年月,婚否,住址,联系方式,主要症状,住院号,备注,是否婴幼儿) values(?,?,?,?,?,?,?,?,?,?,?,?,?,?)") With {.Connection = oleDbConnection1}
-        For Each v In {id, "李四", "女", "38", "160", "52", "", "是", "", "", "腹胀", "", "", "否"}
-            cmd.Parameters.AddWithValue("?", v)
-        Next
-        cmd.ExecuteNonQuery()
-        p_ID = id : PatientID = id : p_name = "李四" : p_gender = "女" : p_age = "38" : p_high = "160"
-        p_bar = "52" : p_mariage = "是" : p_mainStatus = "腹胀" : p_IDNO = ""
+        TestDb.Fresh()
+        TestDb.AddPatient(id, "李四")
+        p_ID = id : PatientID = id : p_name = "李四" : p_gender = "男" : p_age = "40" : p_high = ""
+        p_bar = "" : p_mariage = "" : p_mainStatus = "" : p_IDNO = ""
         OpenEggFilePath = ""
         Return id
     End Function

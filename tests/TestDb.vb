@@ -10,7 +10,9 @@ Imports MEGG_4
 Public Class TestDb
     Public Shared Sub Fresh()
         If oleDbConnection1 IsNot Nothing Then oleDbConnection1.Close()
-        File.Delete(Path.Combine(System.Windows.Forms.Application.StartupPath, "Data", "GI.mdb"))
+        For Each name In {"GI.mdb", "GI.mdb-wal", "GI.mdb-shm"}
+            File.Delete(Path.Combine(System.Windows.Forms.Application.StartupPath, "Data", name))
+        Next
         Assert.True(New clsPublic().LinkAccess())
     End Sub
 
