@@ -18,7 +18,12 @@ Partial Public Class Form1
     Private Sub 帮助文档ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 帮助文档ToolStripMenuItem.Click
         '帮助文档
         Dim strPath As String = Application.StartupPath + "/hlp.pdf"
-        System.Diagnostics.Process.Start(strPath)
+        ' Opening the file needs a program that shows PDFs; without one the reason is shown.
+        Try
+            System.Diagnostics.Process.Start(strPath)
+        Catch ex As Exception
+            MsgBox(ex.Message.ToString)
+        End Try
     End Sub
 
     Private Sub 软件注册ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 软件注册ToolStripMenuItem.Click

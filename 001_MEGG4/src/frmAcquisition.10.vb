@@ -453,7 +453,12 @@ Partial Public Class frmAcquisition
     Private Sub 帮助文档HToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 帮助文档HToolStripMenuItem.Click
         '帮助文档
         Dim strPath As String = Application.StartupPath + "/hlp.pdf"
-        Process.Start(strPath)
+        ' Opening the file needs a program that shows PDFs; without one the reason is shown.
+        Try
+            Process.Start(strPath)
+        Catch ex As Exception
+            MsgBox(ex.Message.ToString)
+        End Try
     End Sub
 
     Private Sub frmAcquisition_MinimumSizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MinimumSizeChanged

@@ -31,7 +31,7 @@ Partial Public Class frmAcquisition
                 g.FillRectangle(bSelectBrush, chan_rect(row))
             End If
             g.DrawString("通道" & (i + 1).ToString, font_Chan, Brushes.Black, 2, chan_h * row + 2)
-            g.DrawString(display_Max_V(row).ToString & "uV", font_kedu, Brushes.Black, 2, chan_h * row + 20)
+            g.DrawString(display_Max_V(row).ToString & "uV", font_kedu, Brushes.Black, 2, chan_h * (row + 1) - 16)
 
             g.DrawLine(Pens.Black, 50, CInt(chan_h * row), 50, CInt(chan_h * (row + 1)))
             g.DrawLine(Pens.Black, 50, ScaleZeroPos(row), 70, ScaleZeroPos(row))
