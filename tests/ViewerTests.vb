@@ -305,6 +305,89 @@ Public Class ViewerTests
     End Sub
 
     <Fact>
+    Public Sub PatientAddedFromTheViewerIsListedInTheMainWindow()
+        Dim id = NewStudy(EggFile.Sines(1500, 3, 3, 3, 3), 1500)
+        Dim f = MainWindow(id)
+        UiDriver.OnForm("frmPatient") = Sub(p)
+                                            Dim patient = CType(p, frmPatient)
+                                            patient.btnAdd.PerformClick()
+                                            patient.txtID.Text = "N001"
+                                            patient.txtName.Text = "钱七"
+                                            patient.cmbGender.Text = "女"
+                                            patient.btnSave.PerformClick()
+                                            patient.btnClose.PerformClick()
+                                        End Sub
+        InViewer(AddressOf f.tspbtnOpen.PerformClick, Sub(v)
+                                                          SelectRegion(v, 300, 700)
+                                                          v.tspAddPatient.PerformClick()
+                                                          Assert.True(AppendPatient)
+                                                      End Sub)
+        Dim listed = Enumerable.Range(0, f.dgPatient.RowCount).Select(Function(i) f.dgPatient(0, i).Value.ToString()).ToArray()
+        f.Close()
+        Assert.Contains("N001", listed)
+        Assert.False(AppendPatient)
+    End Sub
+
+    <Fact>
+    Public Sub ChannelsChosenInSystemSetupAreRecordedAndAnalysedAfterARestart()
+        Dim setup = Path.Combine(Application.StartupPath, "MedIni", "SysSetup")
+        Dim kept = File.ReadAllText(setup)
+        Environment.SetEnvironmentVariable("EGG_DEVICE", "3,3,6,6")
+        If FT_Handle <> 0 Then FT_Close(FT_Handle)
+        FT_Handle = 0 : LinkDeviceOK = False
+        Try
+            Dim f = MainWindow()
+            UiDriver.OnForm("frmSysSetup") = Sub(d)
+                                                 Dim s1 = CType(d, frmSysSetup)
+                                                 s1.ckbChannel2.Checked = False
+                                                 s1.ckbChannel4.Checked = False
+                                                 s1.btnOK.PerformClick()
+                                             End Sub
+            f.系统设置ToolStripMenuItem.PerformClick()
+            f.Close()
+            f.Dispose()
+
+            ' A restart: nothing of the first run is held in memory.
+            bChannelSelectedSample = New Boolean(3) {}
+            TestDb.AddPatient("S001", "孙八")
+            TestDb.Exec("insert into person (医生编号,医生姓名,职务,联系方式,住址,工作单位,备注) values('D001','李医生','医师','1','','',''),('D002','王操作','操作者','2','','','')")
+            f = MainWindow()
+            Assert.Equal({True, False, True, False}, bChannelSelectedSample)
+            f.dgPatient.CurrentCell = f.dgPatient(0, 0)
+            Dim rows = 0
+            UiDriver.OnForm("frmAcquisition") = Sub(a)
+                                                    Dim acq = CType(a, frmAcquisition)
+                                                    acq.tspbtnStart.PerformClick()
+                                                    Dim stopAt As New Timer With {.Interval = 125000}
+                                                    AddHandler stopAt.Tick, Sub()
+                                                                                stopAt.Dispose()
+                                                                                rows = CType(Field(acq, "chan_rect"), Drawing.Rectangle()).Count(Function(r) r.Height > 0)
+                                                                                acq.tspbtnStop.PerformClick()
+                                                                                acq.Close()
+                                                                            End Sub
+                                                    stopAt.Start()
+                                                End Sub
+            f.tspbtnAcquisition.PerformClick()
+            Assert.Equal(2, rows)
+            Assert.Contains("采集完成！", UiDriver.Messages)
+
+            ' The recording, opened again, holds and shows channels 1 and 3, the ones the analysis takes.
+            bChannelSelectedSample = New Boolean(3) {True, True, True, True}
+            f.dgChild.CurrentCell = f.dgChild(0, 0)
+            Dim shown = 0
+            InViewer(AddressOf f.tspbtnOpen.PerformClick, Sub(v)
+                                                              Assert.Equal({True, False, True, False}, bChannelSelectedSample)
+                                                              shown = CType(Field(v, "chan_rect"), Drawing.Rectangle()).Count(Function(r) r.Height > 0)
+                                                          End Sub)
+            f.Close()
+            Assert.Equal(2, shown)
+        Finally
+            File.WriteAllText(setup, kept)
+            bChannelSelectedSample = New Boolean(3) {True, True, True, True}
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub MergeInsideTheProgramGivesFileStudyAndPatient()
         Dim id = "M" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim dir = NewDir()

@@ -95,6 +95,8 @@ Partial Public Class frmAcquisition
             End Try
         Else
             bViewSigal = False
+            ' An opened recording set the channels to its own; a recording takes those of 系统设置.
+            Form1.SystemSetup(0, 0, 0, 0, "Read")
             ButtonVisible(False)
             PatientInformation.Text = "| 病人编号：" & p_ID & "  病人姓名：" & p_name
             ' A hardware test (开始诊断) records at once and ends itself after CollectionTime.
