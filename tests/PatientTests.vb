@@ -7,6 +7,8 @@ Public Class PatientTests
     Public Sub New()
         TestDb.Fresh()
         UiDriver.Start()
+        ' The report settings that the program's start reads; 新增 looks at the report title.
+        Call New clsPublic().SetReportParameter()
     End Sub
 
     Private Shared Sub Fill(ByVal p As frmPatient, ByVal id As String, ByVal name As String, ByVal gender As String, ByVal birth As String)

@@ -13,6 +13,12 @@ Public Class UiDriver
     Public Shared MessageAnswer As DialogResult = DialogResult.Yes
     Private Shared timer As Timer
     Private Shared seen As New HashSet(Of Form)
+    ''' <summary>
+    ''' The font families of every window shown, kept for the whole run: on this Mono with libgdiplus
+    ''' 6.1, a font that was drawn with, finalized together with its family, now and then ends the
+    ''' process with a double free, and the tests show far more windows than one session does.
+    ''' </summary>
+    Private Shared ReadOnly families As New HashSet(Of Object)(New SameObject)
 
     ''' <summary>Starts answering on the calling thread, forgetting what an earlier test left.</summary>
     Public Shared Sub Start()
@@ -35,6 +41,7 @@ Public Class UiDriver
 
     Private Shared Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+            Keep(f)
             Dim kind = f.GetType()
             If kind.Name = "MessageBoxForm" Then
                 Messages.Add(CStr(kind.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
@@ -65,4 +72,29 @@ Public Class UiDriver
             End If
         Next
     End Sub
+
+    Private Shared Sub Keep(ByVal c As Control)
+        families.Add(c.Font.FontFamily)
+        If TypeOf c Is ToolStrip Then
+            For Each item As ToolStripItem In CType(c, ToolStrip).Items
+                families.Add(item.Font.FontFamily)
+            Next
+        End If
+        For Each child As Control In c.Controls
+            Keep(child)
+        Next
+    End Sub
+
+    ''' <summary>Equal when the same object: a FontFamily equals any other of the same name.</summary>
+    Private Class SameObject
+        Implements IEqualityComparer(Of Object)
+
+        Public Shadows Function Equals(ByVal x As Object, ByVal y As Object) As Boolean Implements IEqualityComparer(Of Object).Equals
+            Return x Is y
+        End Function
+
+        Public Shadows Function GetHashCode(ByVal o As Object) As Integer Implements IEqualityComparer(Of Object).GetHashCode
+            Return Runtime.CompilerServices.RuntimeHelpers.GetHashCode(o)
+        End Function
+    End Class
 End Class

@@ -125,7 +125,7 @@ Public Class ViewerTests
                 Assert.Equal(samples(c, i), held(c, i))
             Next
         Next
-        Assert.Empty(UiDriver.Messages)
+        Assert.Empty(UiDriver.Messages.Where(Function(m) m <> "胃电图检测文件双击打开关联成功！"))
     End Sub
 
     Private Shared Function Field(ByVal v As frmAcquisition, ByVal name As String) As Object

@@ -308,9 +308,9 @@ Partial Public Class frmAcquisition
                 For chan_index = 0 To 3
                     If Module1.bChannelSelectedSample(chan_index) = 0 Then Continue For
                     If Module1.Stability_Start = 0 And Module1.Frequency_Start = 0 Then
-                        gg.DrawString(("CPM=" + m_freq_CPM(chan_index).ToString), New Font("宋体", 10, FontStyle.Regular), Brushes.Black, 50, chan_index * chan_h + 50)
+                        gg.DrawString(("CPM=" + m_freq_CPM(chan_index).ToString), font_Chan, Brushes.Black, 50, chan_index * chan_h + 50)
                     Else
-                        gg.DrawString(("CPM=" + freq_N(chan_index).ToString), New Font("宋体", 10, FontStyle.Regular), Brushes.Black, 50, chan_index * chan_h + 50)
+                        gg.DrawString(("CPM=" + freq_N(chan_index).ToString), font_Chan, Brushes.Black, 50, chan_index * chan_h + 50)
                     End If
                 Next chan_index
 

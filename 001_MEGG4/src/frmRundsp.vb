@@ -13,6 +13,7 @@ Public Class frmRundsp
     Private rect_x As Integer
     Private rect_y As Integer
     Private gbmp As Bitmap
+    Private gbmpDrawn As Bitmap
     Private bxy As Boolean = False
     Private bfileInput As Boolean = False
     Private max_data As Single
@@ -154,33 +155,40 @@ Public Class frmRundsp
     ''' succeed leaves its quadrant empty.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
-        g = Graphics.FromImage(gbmp)
-        g.PixelOffsetMode = Drawing2D.PixelOffsetMode.Half
-        g.SmoothingMode = Drawing2D.SmoothingMode.HighSpeed
-        g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
-        g.FillRectangle(Brushes.White, New Rectangle(0, 0, gbmp.Width, gbmp.Height))
-        Y4 = PictureBox1.Height - 10
-        For i As Integer = 0 To 3
-            If bdanalysis(i * 2) <> 1 Then Continue For
-            ' The lowest line's baseline lies 10 px below y_input; it is kept 10 px inside the
-            ' quadrant's bottom edge.
-            Dim x_input As Integer = 110 + (i Mod 2) * (rect_w \ 2)
-            Dim y_input As Integer = 60 + (i \ 2 + 1) * (rect_h \ 2) - 20
-            Dim bDrawn As Boolean
-            Select Case i
-                Case 0
-                    bDrawn = DrawLineToPicturebox(1, strArray1, strArray5, strArrayResult, g, x_input, y_input)
-                Case 1
-                    bDrawn = DrawLineToPicturebox(2, strArray2, strArray6, strArrayResult1, g, x_input, y_input)
-                Case 2
-                    bDrawn = DrawLineToPicturebox(3, strArray3, strArray7, strArrayResult2, g, x_input, y_input)
-                Case Else
-                    bDrawn = DrawLineToPicturebox(4, strArray4, strArray8, strArrayResult3, g, x_input, y_input)
-            End Select
-            If Not bDrawn Then Exit For
-        Next
-        g.Dispose()
-        PictureBox1.CreateGraphics.DrawImage(gbmp, 0, 0)
+        ' The chart is drawn once into each new gbmp (Load and Resize make one); later ticks only
+        ' copy it onto PictureBox1, so its fonts are not made anew ten times a second.
+        If gbmp IsNot gbmpDrawn Then
+            gbmpDrawn = gbmp
+            g = Graphics.FromImage(gbmp)
+            g.PixelOffsetMode = Drawing2D.PixelOffsetMode.Half
+            g.SmoothingMode = Drawing2D.SmoothingMode.HighSpeed
+            g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
+            g.FillRectangle(Brushes.White, New Rectangle(0, 0, gbmp.Width, gbmp.Height))
+            Y4 = PictureBox1.Height - 10
+            For i As Integer = 0 To 3
+                If bdanalysis(i * 2) <> 1 Then Continue For
+                ' The lowest line's baseline lies 10 px below y_input; it is kept 10 px inside the
+                ' quadrant's bottom edge.
+                Dim x_input As Integer = 110 + (i Mod 2) * (rect_w \ 2)
+                Dim y_input As Integer = 60 + (i \ 2 + 1) * (rect_h \ 2) - 20
+                Dim bDrawn As Boolean
+                Select Case i
+                    Case 0
+                        bDrawn = DrawLineToPicturebox(1, strArray1, strArray5, strArrayResult, g, x_input, y_input)
+                    Case 1
+                        bDrawn = DrawLineToPicturebox(2, strArray2, strArray6, strArrayResult1, g, x_input, y_input)
+                    Case 2
+                        bDrawn = DrawLineToPicturebox(3, strArray3, strArray7, strArrayResult2, g, x_input, y_input)
+                    Case Else
+                        bDrawn = DrawLineToPicturebox(4, strArray4, strArray8, strArrayResult3, g, x_input, y_input)
+                End Select
+                If Not bDrawn Then Exit For
+            Next
+            g.Dispose()
+        End If
+        Using pg As Graphics = PictureBox1.CreateGraphics
+            pg.DrawImage(gbmp, 0, 0)
+        End Using
     End Sub
 
     Private Sub InitPdsfftAnalysisData()
