@@ -138,22 +138,46 @@ Public Class ViewerTests
         Return d
     End Function
 
+    ''' <summary>运行谱, then 检查结论 → 确定, in the viewer.</summary>
+    Private Shared Sub AnalyseAndConclude(ByVal v As frmAcquisition)
+        ReportTests.AfterShown("frmRundsp", Sub(r)
+                                                UiDriver.Pump(300)
+                                                r.Close()
+                                            End Sub)
+        v.tspbtnRundsp.PerformClick()
+        ReportTests.AfterShown("frmExamineConclusion", Sub(c)
+                                                           CType(c, frmExamineConclusion).Update.PerformClick()
+                                                           If Not c.IsDisposed Then c.Close()
+                                                       End Sub)
+        v.tsbShowConclusion.PerformClick()
+    End Sub
+
     <Fact>
     Public Sub FileOpenShowsAnOutsideRecordingUnderATemporaryPatient()
+        ' No patient has been chosen in the main window since the start.
+        p_BirthYear = Nothing
         Dim id = "W" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim name = id & "-李四-20261201-7.egg"
         Dim outside = Path.Combine(NewDir(), name)
-        Dim samples = EggFile.Sines(1500, 3, 3, 6, 6)
-        EggFile.Write(outside, id, "李四", samples)
+        Dim samples = EggFile.Sines(6000, 3, 3, 6, 6)
+        EggFile.Write(outside, id, "李四", samples, "Version 1.2.0.1", 3000)
         Dim held As Single = 0
+        Dim reported = False
         Dim f = MainWindow()
         UiDriver.Files.Enqueue(outside)
         InViewer(AddressOf f.tspOpen.PerformClick, Sub(v)
                                                        Assert.True(OpenExternalFile)
-                                                       Assert.Equal(1500, r_DisplayDataIndex)
+                                                       Assert.Equal(6000, r_DisplayDataIndex)
                                                        held = r_DisplayData(2, 700)
+                                                       AnalyseAndConclude(v)
+                                                       ReportTests.AfterShown("frmDataAnalyseReport", Sub(r)
+                                                                                                          reported = True
+                                                                                                          r.Close()
+                                                                                                      End Sub)
+                                                       v.打印报告ToolStripMenuItem.PerformClick()
                                                    End Sub)
         f.Close()
+        Assert.True(reported)
         Assert.Equal(samples(2, 700), held)
         Assert.Contains("系统数据库中没有该病人信息，系统已自动添加该病人信息!", UiDriver.Messages)
         Assert.Equal({"TEMP\" & name}, Rows("select 数据路径 from study where 病人编号=?", "temp-" & id))
@@ -164,21 +188,24 @@ Public Class ViewerTests
     Public Sub OpenButtonOfTheViewerShowsAnotherRecording()
         Dim id = NewStudy(EggFile.Sines(1500, 3, 3, 3, 3), 1500)
         Dim other = Path.Combine(NewDir(), "other.egg")
-        Dim samples = EggFile.Sines(2500, 4, 5, 6, 7)
-        EggFile.Write(other, "X" & id, "王五", samples)
+        Dim samples = EggFile.Sines(6000, 4, 5, 6, 7)
+        EggFile.Write(other, "X" & id, "王五", samples, "Version 1.2.0.1", 3000)
         Dim held(3) As Single
         Browse(id, Sub(v)
                        UiDriver.Files.Enqueue(other)
                        v.tspbtnOpen.PerformClick()
                        UiDriver.Pump(300)
                        Assert.True(bViewSigal)
-                       Assert.Equal(2500, r_DisplayDataIndex)
+                       Assert.Equal(6000, r_DisplayDataIndex)
                        Assert.Equal("| 文件路径：" & other, v.EggFilePath.Text)
-                       For c = 0 To 3 : held(c) = r_DisplayData(c, 2499) : Next
+                       For c = 0 To 3 : held(c) = r_DisplayData(c, 5999) : Next
+                       AnalyseAndConclude(v)
                    End Sub)
         For c = 0 To 3
-            Assert.Equal(samples(c, 2499), held(c))
+            Assert.Equal(samples(c, 5999), held(c))
         Next
+        ' The conclusion is stored under the study the opened file is listed as.
+        Assert.Equal(Rows("select 操作编号 from study where 病人编号=?", "temp-X" & id), Rows("select 操作编号 from DiagnoseReport"))
     End Sub
 
     <Fact>
@@ -328,6 +355,24 @@ Public Class ViewerTests
         Assert.False(AppendPatient)
     End Sub
 
+    ''' <summary>How many of the live dominant-frequency chart's rows show black text where the row's CPM text stands.</summary>
+    Private Shared Function CpmTextRows(ByVal v As frmAcquisition, ByVal shown As Integer) As Integer
+        Dim bmp = CType(Field(v, "gdsp_bmp"), Drawing.Bitmap)
+        Dim rowH = (bmp.Height - 30 - v.HScrollBar1.Height) \ shown
+        Dim found = 0
+        For row = 0 To shown - 1
+            Dim dark = False
+            For y = row * rowH + 48 To Math.Min(row * rowH + 66, bmp.Height - 1)
+                For x = 50 To 150
+                    Dim p = bmp.GetPixel(x, y)
+                    If p.R < 90 AndAlso p.G < 90 AndAlso p.B < 90 Then dark = True
+                Next
+            Next
+            If dark Then found += 1
+        Next
+        Return found
+    End Function
+
     <Fact>
     Public Sub ChannelsChosenInSystemSetupAreRecordedAndAnalysedAfterARestart()
         Dim setup = Path.Combine(Application.StartupPath, "MedIni", "SysSetup")
@@ -354,7 +399,7 @@ Public Class ViewerTests
             f = MainWindow()
             Assert.Equal({True, False, True, False}, bChannelSelectedSample)
             f.dgPatient.CurrentCell = f.dgPatient(0, 0)
-            Dim rows = 0
+            Dim rows = 0, cpmRows = 0
             UiDriver.OnForm("frmAcquisition") = Sub(a)
                                                     Dim acq = CType(a, frmAcquisition)
                                                     acq.tspbtnStart.PerformClick()
@@ -362,6 +407,7 @@ Public Class ViewerTests
                                                     AddHandler stopAt.Tick, Sub()
                                                                                 stopAt.Dispose()
                                                                                 rows = CType(Field(acq, "chan_rect"), Drawing.Rectangle()).Count(Function(r) r.Height > 0)
+                                                                                cpmRows = CpmTextRows(acq, 2)
                                                                                 acq.tspbtnStop.PerformClick()
                                                                                 acq.Close()
                                                                             End Sub
@@ -369,6 +415,7 @@ Public Class ViewerTests
                                                 End Sub
             f.tspbtnAcquisition.PerformClick()
             Assert.Equal(2, rows)
+            Assert.Equal(2, cpmRows)
             Assert.Contains("采集完成！", UiDriver.Messages)
 
             ' The recording, opened again, holds and shows channels 1 and 3, the ones the analysis takes.

@@ -2875,10 +2875,10 @@ Public Class clsPublic
     ''' <summary>
     ''' Pads with spaces up to len bytes in the system default code page, where a double-byte
     ''' character counts as 2. Example: two double-byte characters (4 bytes) with len 8 get 4
-    ''' spaces.
+    ''' spaces. A field no patient row has set (Nothing) is padded as an empty one.
     ''' </summary>
     Public Function GetSpaceString(ByVal str As String, ByVal len As Integer)
-        Dim i_count As Integer = System.Text.Encoding.Default.GetByteCount(str)
+        Dim i_count As Integer = System.Text.Encoding.Default.GetByteCount(str & "")
         If (i_count < len) Then
             For i As Integer = 0 To len - i_count - 1
                 str += " "

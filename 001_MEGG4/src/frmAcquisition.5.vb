@@ -314,6 +314,8 @@ Partial Public Class frmAcquisition
                                 End If
                             Next
                         End If
+                        ' The study number is taken before the study row is added, as File > Open does.
+                        option_ID = instclsPublic.MakeOptionID
                         fLoaddataCreatePatientInfo()
                         tspbtnSave.Enabled = True
                         ButtonVisible(True)
@@ -323,7 +325,7 @@ Partial Public Class frmAcquisition
                         path = Application.StartupPath & "\Data\ReportBackcolor.bmp"
                         ' The background file is read only after the save button and status labels
                         ' are updated. If it is missing, the catch below runs, and the report
-                        ' images, option_ID and the bFilter reset are skipped.
+                        ' images and the bFilter reset are skipped.
                         FileStream = New FileStream(path, FileMode.Open, FileAccess.Read)
                         BinaryReader = New BinaryReader(FileStream)    '创建二进制读取器
                         backcolor = BinaryReader.ReadBytes(FileStream.Length)
@@ -338,8 +340,6 @@ Partial Public Class frmAcquisition
                         pict2_selected = False
                         pict3_selected = False
                         pict4_selected = False
-
-                        option_ID = instclsPublic.MakeOptionID
 
                         ' This resets the filter flag so the newly loaded data starts unfiltered
                         ' in the toggle.

@@ -305,13 +305,15 @@ Partial Public Class frmAcquisition
 
                 freq_x = freq
                 freq_x = freq_x / nn * 2
+                m_freq = 0
                 For chan_index = 0 To 3
                     If Module1.bChannelSelectedSample(chan_index) = 0 Then Continue For
                     If Module1.Stability_Start = 0 And Module1.Frequency_Start = 0 Then
-                        gg.DrawString(("CPM=" + m_freq_CPM(chan_index).ToString), font_Chan, Brushes.Black, 50, chan_index * chan_h + 50)
+                        gg.DrawString(("CPM=" + m_freq_CPM(chan_index).ToString), font_Chan, Brushes.Black, 50, m_freq * chan_h + 50)
                     Else
-                        gg.DrawString(("CPM=" + freq_N(chan_index).ToString), font_Chan, Brushes.Black, 50, chan_index * chan_h + 50)
+                        gg.DrawString(("CPM=" + freq_N(chan_index).ToString), font_Chan, Brushes.Black, 50, m_freq * chan_h + 50)
                     End If
+                    m_freq = m_freq + 1
                 Next chan_index
 
             End If

@@ -447,7 +447,7 @@ Public Class frmDataAnalyseReport
                 age = r_age
                 ' A birth value longer than 4 characters is taken as a full date and the age is
                 ' recomputed from it. If that fails, the age parsed from r_age is kept.
-                If (p_BirthYear.Length > 4) Then
+                If (Len(p_BirthYear) > 4) Then
                     Try
                         If (p_Baby = "是") Then
                             age = instclsPublic.GetAgeMonth(p_BirthYear)
