@@ -72,7 +72,7 @@ Public Class AnalysisTests
     End Sub
 
     ''' <summary>Clicks a button that opens a dialog; act runs in the dialog once it shows, then it closes.</summary>
-    Private Shared Sub InDialog(ByVal button As ToolStripItem, ByVal form As String, ByVal act As Action(Of Form))
+    Friend Shared Sub InDialog(ByVal button As ToolStripItem, ByVal form As String, ByVal act As Action(Of Form))
         Dim failure As Exception = Nothing
         UiDriver.OnForm(form) = Sub(f) f.BeginInvoke(Sub()
                                                          Try
@@ -87,7 +87,7 @@ Public Class AnalysisTests
     End Sub
 
     ''' <summary>运行频谱 in the viewer: the analysis is made, drawn and stored.</summary>
-    Private Shared Sub RunningSpectrum(ByVal viewer As frmAcquisition)
+    Friend Shared Sub RunningSpectrum(ByVal viewer As frmAcquisition)
         InDialog(viewer.tspbtnRundsp, "frmRundsp", Sub(f) UiDriver.Pump(300))
     End Sub
 

@@ -140,16 +140,8 @@ Public Class ViewerTests
 
     ''' <summary>运行谱, then 检查结论 → 确定, in the viewer.</summary>
     Private Shared Sub AnalyseAndConclude(ByVal v As frmAcquisition)
-        ReportTests.AfterShown("frmRundsp", Sub(r)
-                                                UiDriver.Pump(300)
-                                                r.Close()
-                                            End Sub)
-        v.tspbtnRundsp.PerformClick()
-        ReportTests.AfterShown("frmExamineConclusion", Sub(c)
-                                                           CType(c, frmExamineConclusion).Update.PerformClick()
-                                                           If Not c.IsDisposed Then c.Close()
-                                                       End Sub)
-        v.tsbShowConclusion.PerformClick()
+        AnalysisTests.RunningSpectrum(v)
+        AnalysisTests.InDialog(v.tsbShowConclusion, "frmExamineConclusion", Sub(c) CType(c, frmExamineConclusion).Update.PerformClick())
     End Sub
 
     <Fact>
