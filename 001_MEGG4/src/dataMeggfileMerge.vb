@@ -32,6 +32,7 @@ Public Class dataMeggfileMerge
         If Not (mystream Is Nothing) Then
             '文件流
             br = New BinaryReader(mystream)
+            Try
 
             r_title = br.ReadString
 
@@ -256,10 +257,11 @@ Public Class dataMeggfileMerge
                 signal_type = br.ReadInt32
             End If
 
-            br.Close()
-            mystream.Close()
-
             Return True
+            Finally
+                br.Close()
+                mystream.Close()
+            End Try
         Else
             Return False
         End If
@@ -314,8 +316,8 @@ Public Class dataMeggfileMerge
             oleDbReader = clsdbfile.DataReader(oleDbConnection1, strSql)
             If Not oleDbReader.Read() Then  '新建一个病人库记录
                 clsdbfile.MergeRecord()
-                oleDbReader.Close()
             End If
+            oleDbReader.Close()
 
         Catch ex As Exception
             MessageBox.Show("数据保存出错！" & ex.Message.ToString, "信息提示", MessageBoxButtons.OK, MessageBoxIcon.Information)
