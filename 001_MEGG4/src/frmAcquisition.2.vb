@@ -236,8 +236,8 @@ Partial Public Class frmAcquisition
                     oleDbReader = instclsPublic.DataReader(oleDbConnection1, strSQl)
                     If Not oleDbReader.Read Then
                         instclsPublic.CollectionRecord()
-                        oleDbReader.Close()
                     End If
+                    oleDbReader.Close()
                 Catch ex As Exception
                     ' A save failure halts acquisition so recording does not continue unsaved.
                     TimeAcquisition.Enabled = False
