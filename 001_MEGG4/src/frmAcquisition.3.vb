@@ -79,10 +79,10 @@ Partial Public Class frmAcquisition
                     FT_GetStatus(FT_Handle, txrdy, rxrdy, Event_)
 
                     ' Before the first request, stale input is drained, but only when more than 73
-                    ' bytes are waiting. The count read into txrdy is passed to FT_Read as the
-                    ' byte count.
+                    ' bytes are waiting. The count read into txrdy, limited to the size of
+                    ' readBuffer, is passed to FT_Read as the byte count.
                     If txrdy > 9 * 8 + 1 Then
-                        FT_Read(FT_Handle, readBuffer, txrdy, FT_ReadBytes)
+                        FT_Read(FT_Handle, readBuffer, Math.Min(txrdy, readBuffer.Length), FT_ReadBytes)
                     End If
                 End If
 
@@ -90,7 +90,7 @@ Partial Public Class frmAcquisition
                 ftStatus = FT_Write(FT_Handle, sendBuffer, 8, 8)
                 If ftStatus = FT_STATUS.FT_OK Then
                     FT_GetStatus(FT_Handle, txrdy, rxrdy, Event_)
-                    ftStatus = FT_Read(FT_Handle, readBuffer, txrdy, FT_ReadBytes)
+                    ftStatus = FT_Read(FT_Handle, readBuffer, Math.Min(txrdy, readBuffer.Length), FT_ReadBytes)
                     If FT_ReadBytes > 0 Then
                         For i As Integer = 0 To FT_ReadBytes - 1
                             ' dataCache is a ring. Both counters keep growing and are reduced
@@ -156,11 +156,8 @@ Partial Public Class frmAcquisition
                                         ' acquisition.
                                         For x As Integer = 0 To getBuffer(6) \ 8 - 1
                                             Try
-                                                If tmpCount > tmpData.Length Then
-                                                    ReDim Preserve tmpData(0, 2 * numpoints)
-                                                    ReDim Preserve tmpData(1, 2 * numpoints)
-                                                    ReDim Preserve tmpData(2, 2 * numpoints)
-                                                    ReDim Preserve tmpData(3, 2 * numpoints)
+                                                If tmpCount >= tmpData.GetLength(1) Then
+                                                    ReDim Preserve tmpData(tmpData.GetUpperBound(0), Math.Max(2 * numpoints, 2 * tmpData.GetLength(1)))
                                                 End If
                                                 ' Each sample is 8 bytes: two big-endian bytes per
                                                 ' channel for four channels, offset by 32768. Bytes
@@ -367,6 +364,10 @@ Partial Public Class frmAcquisition
                         start_index = x_start
                     End If
 
+                    If start_index < 0 Then
+                        start_index = 0
+                    End If
+
                     psd_start = start_index
 
                     l = 50
@@ -558,7 +559,9 @@ Partial Public Class frmAcquisition
                         gg.FillRectangle(bSelectBrush, New Rectangle(InstSingalselect.StartPoint.X, 0, Math.Abs(InstSingalselect.EndPoint.X - InstSingalselect.StartPoint.X), PictureBox1.Height))
                         gg.DrawLine(Pens.Blue, InstSingalselect.StartPoint.X, 10, InstSingalselect.EndPoint.X, 10)
                         If SingalRegionSelected Then
-                            pen_SRS = New Pen(Color.Red, 3)
+                            If pen_SRS Is Nothing Then
+                                pen_SRS = New Pen(Color.Red, 3)
+                            End If
 
                             gg.DrawRectangle(pen_SRS, New Rectangle(InstSingalselect.StartPoint.X, 1, Math.Abs(InstSingalselect.EndPoint.X - InstSingalselect.StartPoint.X), PictureBox1.Height - 3))
                         End If
