@@ -41,6 +41,7 @@ Partial Public Class frmAcquisition
                 If chan_total <= 0 Then
                     MessageBox.Show("采样通道数不能为零！", "信息提示...", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                     TimeView.Enabled = False
+                    g.Dispose()
                     Exit Sub
                 End If
 
@@ -48,12 +49,15 @@ Partial Public Class frmAcquisition
                 fDisplay_wave(g)
             End If
 
-            PictureBox1.CreateGraphics.DrawImage(bmp, 0, 0)
+            Using pg As Graphics = PictureBox1.CreateGraphics()
+                pg.DrawImage(bmp, 0, 0)
+            End Using
             g.Dispose()
 
         Catch ex As Exception
             ' Stopping the timer keeps a drawing error from repeating on each tick.
             TimeView.Enabled = False
+            If g IsNot Nothing Then g.Dispose()
             MessageBox.Show("画图形出错！", "WaveDrawPic_Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -140,7 +144,7 @@ Partial Public Class frmAcquisition
             ' Copies only points not yet copied. DisplayDataIndex advances with each one, so no
             ' point is copied twice across ticks.
             For nn = DisplayDataIndex To num - 1
-                If (nn > tmpData.Length) Or (nn > DisplayData.Length) Then
+                If (nn > tmpData.GetUpperBound(1)) Or (nn > DisplayData.GetUpperBound(1)) Then
                     MessageBox.Show("采样数组下标超出范围")
                     TimeView.Enabled = False
                     Exit Sub
@@ -188,7 +192,9 @@ Partial Public Class frmAcquisition
                                     j1 = j1 + 1
                                 End If
                             Next
-                            gg.DrawLine(New Pen(Color.LightGray, 5), CInt(X), chan_h * j1, CInt(X), iWave_high - 30)
+                            Using grayPen As New Pen(Color.LightGray, 5)
+                                gg.DrawLine(grayPen, CInt(X), chan_h * j1, CInt(X), iWave_high - 30)
+                            End Using
                         End If
                     Else
                         ' Wrap-around sweep. Each point keeps the fixed column 50 + (i Mod
@@ -224,7 +230,9 @@ Partial Public Class frmAcquisition
                                 End If
                             Next
 
-                            gg.DrawLine(New Pen(Color.LightGray, 5), CInt(m), chan_h * j2, CInt(m), iWave_high - 30)
+                            Using grayPen As New Pen(Color.LightGray, 5)
+                                gg.DrawLine(grayPen, CInt(m), chan_h * j2, CInt(m), iWave_high - 30)
+                            End Using
                         End If
                     End If
                     For j = 0 To 3
@@ -555,6 +563,7 @@ Partial Public Class frmAcquisition
                     End If
                 End If
 
+                oleDbReader.Close()
                 strSQL = "select * from DiagnoseReport where 操作编号='" + Replace(option_ID, "'", "''") + "' and 病人编号='" + Replace(PatientID, "'", "''") + "'"
                 instclsPublic = New clsPublic
                 oleDbReader = instclsPublic.DataReader(oleDbConnection1, strSQL)
@@ -566,6 +575,7 @@ Partial Public Class frmAcquisition
                     End If
                 End If
 
+                oleDbReader.Close()
                 strSQL = "select * from AnalyseData where 操作编号='" + Replace(option_ID, "'", "''") + "'"
                 instclsPublic = New clsPublic
                 oleDbReader = instclsPublic.DataReader(oleDbConnection1, strSQL)
@@ -576,13 +586,16 @@ Partial Public Class frmAcquisition
                         MsgBox("删除记录出错！")
                     End If
                 End If
+                oleDbReader.Close()
                 ' Cleared so a later close does not repeat these deletes.
                 option_ID = ""
             End If
         End If
-        ' These two lines run on every path, even when closing was cancelled above.
-        OpenEggFilePath = ""
-        Me.TimerPlay.Enabled = False
+        ' These two lines run only when closing goes ahead.
+        If Not e.Cancel Then
+            OpenEggFilePath = ""
+            Me.TimerPlay.Enabled = False
+        End If
     End Sub
 
 
