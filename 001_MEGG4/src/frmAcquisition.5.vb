@@ -33,6 +33,8 @@ Partial Public Class frmAcquisition
                     ' dividing by add_x pixels per sample, and adding r_dataStart. For example, X
                     ' = 150, add_x = 0.5 and r_dataStart = 1000 give (150 - 50) / 0.5 + 1000 =
                     ' 1200.
+                    InstSingalselect.StartPoint.X = InstSingalselect.StartPoint2.X
+                    DeleteSingalStartPosition = DeleteSingalStartPositionCopy
                     DeleteSingalEndPosition = (InstSingalselect.EndPoint.X - 50) / add_x + r_dataStart
                     DeleteSingalNumber = DeleteSingalEndPosition - DeleteSingalStartPosition ''横坐标是经过倍乘过的
                 Else
@@ -113,7 +115,7 @@ Partial Public Class frmAcquisition
             End If
         End If
         '零电位标尺偏移完结
-        If PictureBox1.Cursor = Cursors.SizeNS Then
+        If ScaleZeroPosMove = True Then
             ScaleZeroPosMove = False
         End If
         ''选中区域显示
@@ -504,8 +506,8 @@ Partial Public Class frmAcquisition
                     ' patient.
                     If oleDbReader.Read() = False Then
                         instclsPublic.CollectionRecord()
-                        oleDbReader.Close()
                     End If
+                    oleDbReader.Close()
                 End If
                 ' The caches are reset whether or not anything was saved.
                 dataCacheLength = 0
