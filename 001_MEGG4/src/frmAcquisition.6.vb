@@ -20,9 +20,10 @@ Partial Public Class frmAcquisition
             MySaveDlg.FileName = ""
             If MySaveDlg.ShowDialog() = DialogResult.OK Then
 
+                Dim FileStream As Stream = Nothing
                 Try
                     Dim FilePath As String = MySaveDlg.FileName
-                    Dim FileStream As Stream = New FileStream(FilePath, FileMode.Create)
+                    FileStream = New FileStream(FilePath, FileMode.Create)
                     Dim BinWrite As BinaryWriter = New BinaryWriter(FileStream)
                     ' The file begins with two length-prefixed strings, then the fields below in
                     ' this exact order and type. Any reader of .egg files must read them back the
@@ -88,6 +89,7 @@ Partial Public Class frmAcquisition
                     MsgBox("文件保存成功！")
                 Catch ex As Exception
 
+                    If FileStream IsNot Nothing Then FileStream.Close()
                     MsgBox("文件保存出错！")
                 End Try
 
@@ -109,7 +111,13 @@ Partial Public Class frmAcquisition
         MySaveDlg.InitialDirectory = Application.StartupPath & "\Image"
         MySaveDlg.FileName = ""
         If MySaveDlg.ShowDialog() = DialogResult.OK Then
-            bmp.Save(MySaveDlg.FileName)
+            If MySaveDlg.FilterIndex = 1 Then
+                bmp.Save(MySaveDlg.FileName, System.Drawing.Imaging.ImageFormat.Jpeg)
+            ElseIf MySaveDlg.FilterIndex = 2 Then
+                bmp.Save(MySaveDlg.FileName, System.Drawing.Imaging.ImageFormat.Bmp)
+            Else
+                bmp.Save(MySaveDlg.FileName)
+            End If
 
 
         End If
@@ -204,17 +212,20 @@ Partial Public Class frmAcquisition
             ' The image is scaled to the margin box less 10 pixels because it is drawn at offset
             ' (10,10). A 900x600 box gives an 890x590 image.
             bit = New Bitmap(r, e.MarginBounds.Width - 10, e.MarginBounds.Height - 10)
+            r.Dispose()
 
 
             Dim gwrk As String = Application.StartupPath & "\bmp001.jpg"
 
             bit.Save(gwrk, System.Drawing.Imaging.ImageFormat.Jpeg)
+            bit.Dispose()
 
             Dim giv As Image
 
             giv = New Bitmap(gwrk)
 
             g.DrawImage(giv, 10, 10)
+            giv.Dispose()
 
 
         End If
@@ -277,9 +288,10 @@ Partial Public Class frmAcquisition
 
     Private Sub 报告ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 报告ToolStripMenuItem1.Click
         ' 将信号的图形保存成字节数组，写入数据库图片字段
-        bmp.Save("C:\sigpic.jpg")
+        Dim sigPicPath As String = Path.Combine(Path.GetTempPath(), "sigpic.jpg")
+        bmp.Save(sigPicPath)
         Dim pic() As Byte
-        Dim file As New IO.FileStream("C:\sigpic.jpg", IO.FileMode.Open, IO.FileAccess.Read)
+        Dim file As New IO.FileStream(sigPicPath, IO.FileMode.Open, IO.FileAccess.Read)
         ' VB array bounds are inclusive, so Length - 1 gives exactly Length bytes. A 2048-byte
         ' file fills indices 0 to 2047.
         ReDim pic(file.Length - 1)
@@ -298,11 +310,13 @@ Partial Public Class frmAcquisition
         ' number.
         If oleDbReader.Read() Then
             strsql = "delete from SignalPic where 操作编号='" & Replace(oleDbReader.GetValue(0).ToString, "'", "''") & "'"
+            oleDbReader.Close()
             intResult = instclsPublic.DataExecuteNonQuery(oleDbConnection1, strsql)
             If intResult < 1 Then
                 MsgBox("删除记录出错！")
             End If
         End If
+        oleDbReader.Close()
 
         Dim emd As New OleDbCommand
 
