@@ -135,8 +135,9 @@ Namespace Microsoft.Office.Interop.Excel
             Save()
         End Sub
 
-        ''' <summary>Closes without saving, and closes the window if the workbook is shown.</summary>
-        Public Sub Close()
+        ''' <summary>Saves only when SaveChanges is True, and closes the window if the workbook is shown.</summary>
+        Public Sub Close(Optional SaveChanges As Object = Nothing)
+            If SaveChanges IsNot Nothing AndAlso CBool(SaveChanges) Then Save()
             _books.Books.Remove(Me)
             If _window IsNot Nothing Then _window.Close()
             _window = Nothing

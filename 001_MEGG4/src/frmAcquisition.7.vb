@@ -25,10 +25,10 @@ Partial Public Class frmAcquisition
                 ' Overwrites the chosen file with the template, so the report is filled into a
                 ' copy and the template stays unchanged.
                 System.IO.File.Copy(strTemplateFile, subPatientsave.FileName, True)
+                Dim app As Excel.Application = Nothing
+                Dim book As Excel.Workbook = Nothing
                 Try
 
-                    Dim app As Excel.Application
-                    Dim book As Excel.Workbook
                     Dim sheet As Excel.Worksheet
                     app = New Excel.ApplicationClass
                     app.Visible = False
@@ -112,6 +112,8 @@ Partial Public Class frmAcquisition
 
                 Catch ex As Exception
                     MsgBox(ex.Message.ToString)
+                    If book IsNot Nothing Then book.Close(False)
+                    If app IsNot Nothing Then app.Quit()
 
                 End Try
 
@@ -145,6 +147,9 @@ Partial Public Class frmAcquisition
         Dim picgit As Image = New Bitmap(PicStr)
         e1.DrawImage(picgit, 10, 10)
         picgit.Dispose()
+        printBmp.Dispose()
+        circlePen.Dispose()
+        myFont.Dispose()
 
     End Sub
 
