@@ -710,6 +710,10 @@ Public Class frmDataAnalyseReport
             Dim sqlinsert As String
             '读取报告地址
             repportPath = GetMedHisReportPath()
+            If String.IsNullOrEmpty(repportPath) Then
+                MessageBox.Show("未找到报告路径，报告导出失败", "错误信息", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return
+            End If
 
             '设置报告名
             reportName = r_ID + "-" + r_name + ApplyID
