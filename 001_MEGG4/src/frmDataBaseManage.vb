@@ -27,6 +27,7 @@ Public Class frmDataBaseManage
     End Sub
     Private Sub dgTable_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dgTable.MouseClick
         Dim curr_cell As Integer
+        If dgTable.CurrentCell Is Nothing Then Exit Sub
         curr_cell = dgTable.CurrentCell.RowIndex
         tb_name = ""
         ' Each dgTable row holds one table name; an empty name loads nothing.
@@ -102,24 +103,23 @@ Public Class frmDataBaseManage
                 End If
                 Dim pk As DataColumn() 'key
                 ' FillSchema with SchemaType.Mapped reads only the schema, no rows, and fills
-                ' PrimaryKey. Each key column found in the grid overwrites strsql, so the
-                ' statement uses the last matched key column alone.
+                ' PrimaryKey. Every key column found in the grid is joined into the where
+                ' clause with AND, so the statement uses all matched key columns.
                 pk = ds.Tables(0).PrimaryKey
+                Dim keyWhere As String = ""
                 '遍历主键数组
                 For i As Integer = 0 To pk.Length - 1
                     dtc = pk(i)
                     For j = 0 To dgRecord.ColumnCount
                         '如果列名和主键名相等
                         If dtc.ColumnName = dgRecord.Columns(j).HeaderText.ToString Then
-                            If dgRecord.Columns(j).ValueType.ToString = "System.Int32" Then
-                                strsql = "delete from " & tb_name & " where " & dtc.ColumnName & " = " & dgRecord.Rows(Cur_row).Cells(j).Value.ToString
-                            Else
-                                strsql = "delete from " & tb_name & " where " & dtc.ColumnName & " = '" & dgRecord.Rows(Cur_row).Cells(j).Value.ToString.Replace("'", "''") & "'"
-                            End If
+                            If keyWhere <> "" Then keyWhere = keyWhere & " and "
+                            keyWhere = keyWhere & dtc.ColumnName & " = " & KeyLiteral(dgRecord.Columns(j).ValueType, dgRecord.Rows(Cur_row).Cells(j).Value)
                             Exit For
                         End If
                     Next
                 Next i
+                If keyWhere <> "" Then strsql = "delete from " & tb_name & " where " & keyWhere
                 '执行  Delete SQL 语句
                 intAffected = instclsPublic.DataExecuteNonQuery(oleDbConnection1, strsql)
                 '将执行Delete语句后的记录再显示在DataGridView上
@@ -148,6 +148,21 @@ Public Class frmDataBaseManage
             MsgBox(ex.Message)
         End Try
     End Sub
+
+    Private Function KeyLiteral(ByVal valueType As Type, ByVal value As Object) As String
+        Select Case Type.GetTypeCode(valueType)
+            Case TypeCode.Byte, TypeCode.SByte, TypeCode.Int16, TypeCode.UInt16, TypeCode.Int32, TypeCode.UInt32, TypeCode.Int64, TypeCode.UInt64, TypeCode.Decimal
+                Return Convert.ToString(value, Globalization.CultureInfo.InvariantCulture)
+            Case TypeCode.Single
+                Return Convert.ToSingle(value).ToString("R", Globalization.CultureInfo.InvariantCulture)
+            Case TypeCode.Double
+                Return Convert.ToDouble(value).ToString("R", Globalization.CultureInfo.InvariantCulture)
+            Case TypeCode.DateTime
+                Return "#" & Convert.ToDateTime(value).ToString("MM/dd/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "#"
+            Case Else
+                Return "'" & value.ToString.Replace("'", "''") & "'"
+        End Select
+    End Function
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim intAffected As Integer
