@@ -85,6 +85,7 @@ Public Class frmDepartment
             oleDbReader.Close()
             Return
         Else
+            oleDbReader.Close()
             strVal = DateTime.Now.ToString("yyyyMMddHHmmssfff")
             ' The ID is the current time as 17 digits (year down to milliseconds). Because every
             ' ID has the same width, text order matches creation order, so "order by 科室编号 desc"
@@ -114,6 +115,7 @@ Public Class frmDepartment
             oleDbReader.Close()
             Return False
         Else
+            oleDbReader.Close()
 
             sql = "update Department set 科室名称='" & SqlText(txtName.Text) & "',是否申请科室=" & ckbApply.Checked.ToString & ",是否执行科室=" & ckbExcute.Checked.ToString & ",备注='" & SqlText(txtBZ.Text) & "' where 科室编号 = '" & SqlText(selected_ID) & "'"
             res = instclsPublic.DataExecuteNonQuery(oleDbConnection1, sql)
@@ -146,6 +148,7 @@ Public Class frmDepartment
             MessageBox.Show("该科室名称已经在患者信息中使用,不允许删除!", "信息提示", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Return
         End If
+        oleDbReader.Close()
 
 
         Dim result As Integer = MessageBox.Show("确实要删除该条科室信息吗？", "信息提示", _
