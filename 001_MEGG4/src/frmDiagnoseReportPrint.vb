@@ -45,6 +45,7 @@ Public Class frmDiagnoseReportPrint
                   "where 操作编号= ?"
 
         cDS = GetDataSet(cStrSQL, "DTDiagnose", CStr(option_ID))
+        If cDS Is Nothing Then Return False
 
         '实例化水晶表
         Dim crt As New DiagnoseCReport
