@@ -250,7 +250,9 @@ Public Class frmDisplayResultReport
 
         '实例化水晶表
         Dim crt As New CRDisplayResultReport
-        crt.SetDataSource(cDS)
+        If cDS IsNot Nothing Then
+            crt.SetDataSource(cDS)
+        End If
         crt.PrintOptions.PaperSize = PaperSize.PaperA4
         'SummaryInfo 属性提供报表主题、主体、作者等信息，这些信息以后可以用来搜索报表。
         document = crt
@@ -259,6 +261,14 @@ Public Class frmDisplayResultReport
 
         Return True
     End Function
+
+    Private Sub frmDisplayResultReport_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        If document IsNot Nothing Then
+            CrystalReportViewer1.ReportSource = Nothing
+            document.Dispose()
+            document = Nothing
+        End If
+    End Sub
 
     ''' <summary>
     ''' Shared between InitialReport, which creates it, and Load, which fills its parameters and
