@@ -29,6 +29,7 @@ Public Class frmDoctor
             Next
             oleDbReader.Close()
         Else
+            oleDbReader.Close()
         End If
     End Sub
 
@@ -133,6 +134,7 @@ Public Class frmDoctor
             oleDbReader.Close()
             Exit Sub
         End If
+        oleDbReader.Close()
 
         ' Fifteen pieces: the seven values alternate with the quote and comma separators.
         str = New String(14) {}
