@@ -271,6 +271,7 @@ Public Class frmExamineConclusion
             tbDoctor_Name.Text = doctor_name
             tbOption_Date.Text = option_date
         End If
+        oleDbReader.Close()
         ' Channels 0/1 map to 1 and 2/3 to 3; any other Weidou_channel leaves iGastria at 0.
         If Weidou_channel = 0 Or Weidou_channel = 1 Then
             iGastria = 1
@@ -322,6 +323,7 @@ Public Class frmExamineConclusion
             MessageBox.Show("此病人信息已经存在，请选择修改！", "提示信息", MessageBoxButtons.OK, MessageBoxIcon.Information)
             oleDbReader.Close()
         Else
+            oleDbReader.Close()
             sSQL = "insert into DiagnoseReport(操作编号,病人编号,病人姓名,医生姓名,诊断日期,诊断结果,医生建议) " & "values('" & SqlText(tbOption_ID.Text) & "','" & SqlText(tbP_ID.Text) & "','" & SqlText(tbP_Name.Text) & "','" & SqlText(tbDoctor_Name.Text) & "','" & SqlText(tbOption_Date.Text) & "','" & SqlText(rtbDiagnose_result.Text) & "','" & SqlText(rtbDoctor_advice.Text) & "')"
             result = instclsPublic.DataExecuteNonQuery(oleDbConnection1, sSQL)
             If result >= 1 Then
@@ -334,12 +336,14 @@ Public Class frmExamineConclusion
                     ' update succeeded.
                     If oleDbReader.GetValue(8) = "否" Then
                         sSQL = "update study set 分析='是' where 操作编号='" & SqlText(oleDbReader.GetValue(1)) & "'" & "  and 病人编号='" & SqlText(oleDbReader.GetValue(0)) & "'"
+                        oleDbReader.Close()
                         result = instclsPublic.DataExecuteNonQuery(oleDbConnection1, sSQL)
                         If result >= 1 Then
                             MsgBox("数据保存成功！")
                         End If
                     End If
                 End If
+                oleDbReader.Close()
             Else
                 MsgBox("数据保存失败！")
             End If
@@ -385,6 +389,7 @@ Public Class frmExamineConclusion
             End If
 
         Else
+            oleDbReader.Close()
 
             sSQL = "insert into DiagnoseReport(操作编号,病人编号,病人姓名,医生姓名,诊断日期,诊断结果,医生建议) " & "values('" & SqlText(tbOption_ID.Text) & "','" & SqlText(tbP_ID.Text) & "','" & SqlText(tbP_Name.Text) & "','" & SqlText(tbDoctor_Name.Text) & "','" & SqlText(tbOption_Date.Text) & "','" & SqlText(rtbDiagnose_result.Text) & "','" & SqlText(rtbDoctor_advice.Text) & "')"
             result = instclsPublic.DataExecuteNonQuery(oleDbConnection1, sSQL)
@@ -394,6 +399,7 @@ Public Class frmExamineConclusion
                 If oleDbReader.Read = True Then
                     If oleDbReader.GetValue(8) = "否" Then
                         sSQL = "update study set 分析='是' where 操作编号='" & SqlText(oleDbReader.GetValue(1)) & "'" & "  and 病人编号='" & SqlText(oleDbReader.GetValue(0)) & "'"
+                        oleDbReader.Close()
                         result = instclsPublic.DataExecuteNonQuery(oleDbConnection1, sSQL)
                         If result >= 1 Then
                             MsgBox("数据保存成功！")
@@ -405,6 +411,7 @@ Public Class frmExamineConclusion
                         End If
                     End If
                 End If
+                oleDbReader.Close()
             Else
                 MsgBox("数据保存失败！")
             End If
