@@ -69,7 +69,9 @@ Public Class frmFFTRun
                 End If
             End If
             gdsp.Dispose()
-            PictureBox1.CreateGraphics.DrawImage(gdsp_bmp, 0, 0)
+            Using gPic As Graphics = PictureBox1.CreateGraphics
+                gPic.DrawImage(gdsp_bmp, 0, 0)
+            End Using
         Catch ex As Exception
             ' Any drawing failure stops the timer, so the error box appears once, not on every
             ' tick.
@@ -121,7 +123,7 @@ Public Class frmFFTRun
                     getPSD_period(temp_Allchan_F(j), temp_Allchan_F(j).Length, 1, temp_all_F(j), max_CPM(j))
                     psd_L(j) = temp_all_F(j).Length '求取temp_all_F(j)数组的长度
                 Next j
-                MsgBox(psd_L(0))
+                System.Diagnostics.Debug.WriteLine(psd_L(0))
 
                 '绘制运行谱
                 Dim normal(3) As Single '标10mV 32.768CPM;对特定的通道进行标定
@@ -144,7 +146,7 @@ Public Class frmFFTRun
                     Next k
                 Next j
                 Dim temp_msg As Single = (PictureBox1.Width - 20) / psd_L(0)
-                MsgBox(temp_msg)
+                System.Diagnostics.Debug.WriteLine(temp_msg)
 
             End If
 
