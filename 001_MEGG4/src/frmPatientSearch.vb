@@ -43,14 +43,17 @@ Public Class frmPatientSearch
         '将病人信息表的字段信息添加到cmb下
 
         oleDbReader = instclsPublic.DataReader(oleDbConnection1, strsql)
-        If oleDbReader.Read Then
-            For i As Integer = 0 To oleDbReader.FieldCount - 1
-                cmb.Items.Add(oleDbReader.GetName(i).ToString)
-            Next
-            oleDbReader.Close()
-        Else
+        Try
+            If oleDbReader.Read Then
+                For i As Integer = 0 To oleDbReader.FieldCount - 1
+                    cmb.Items.Add(oleDbReader.GetName(i).ToString)
+                Next
+            Else
 
-        End If
+            End If
+        Finally
+            oleDbReader.Close()
+        End Try
     End Sub
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -63,7 +66,7 @@ Public Class frmPatientSearch
         Dim strsql As String = ""
         ' "1=1" lets the filter below be joined with " and "; with no typed text, every row is
         ' listed.
-        strsql = "select 病人编号,病人名称,性别,年龄,身高,体重,出生年月,婚否 as 婚姻状况,住址,联系方式,主要症状,住院号,备注,申请科室,执行科室,登记日期,床号 from patient where 1=1"
+        strsql = "select 病人编号,病人名称,性别,年龄,身高,体重,出生年月,婚否 as 婚姻状况,住址,联系方式,主要症状,住院号,备注,申请科室,执行科室,登记日期,床号 from patient where 1=1 and 病人编号<>'" + replace_Num.Replace("'", "''") + "'"
         If cmbWord.Text <> "" Then
             If txtFiled.Text = "" Then
                 strsql = strsql + " order by 登记日期 desc"
