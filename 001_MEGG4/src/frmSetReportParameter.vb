@@ -168,6 +168,11 @@ Public Class frmSetReportParameter
         ' Opens the file read-only and closes it once loading returns.
         Dim fileStream As Stream = New FileStream(filePath, FileMode.Open, FileAccess.Read)
         Dim img As Image = LoadImageFromStream(fileStream)
+        If img IsNot Nothing Then
+            Dim copy As Image = New Bitmap(img)
+            img.Dispose()
+            img = copy
+        End If
         fileStream.Close()
         fileStream.Dispose()
 
@@ -252,7 +257,13 @@ Public Class frmSetReportParameter
                 If dataPath IsNot Nothing Then
                     picSign.BackgroundImageLayout = ImageLayout.Zoom
 
-                    picSign.BackgroundImage = LoadImageFromStream(dataPath)
+                    Dim loaded As Image = LoadImageFromStream(dataPath)
+                    If loaded Is Nothing Then
+                        MessageBox.Show("无法打开文件:" + openFileDialog.FileName)
+                    Else
+                        picSign.BackgroundImage = New Bitmap(loaded)
+                        loaded.Dispose()
+                    End If
                 End If
             Catch ex As Exception
                 MessageBox.Show("无法打开文件:" + ex.Message)
