@@ -21,6 +21,7 @@ Public Class Form1
             Me.Button2.Enabled = True
         Else
             Me.Button2.Enabled = False
+            Me.Button3.Enabled = False
 
             MsgBox("文件打开失败", vbInformation)
         End If
