@@ -27,6 +27,7 @@ Public Class data
         If Not (stm Is Nothing) Then
 
             br = New BinaryReader(stm)
+            Try
 
             r_title = br.ReadString
 
@@ -168,7 +169,6 @@ Public Class data
 
             r_Eventeat_index = br.ReadInt32
 
-            r_Eventeat_index = 0
             ReDim Preserve r_Event_eat(r_Eventeat_index)
             Dim tx1 As Integer = 0
             For j1 = 0 To r_Eventeat_index - 1
@@ -179,6 +179,7 @@ Public Class data
                     tx1 += 1
                 End If
             Next
+            r_Eventeat_index = 0
             Dim version_last As String
             version_last = Mid(r_version, r_version.Length)
 
@@ -192,6 +193,10 @@ Public Class data
             br.Close()
             stm.Close()
             Return True
+            Finally
+                br.Close()
+                stm.Close()
+            End Try
         Else
             Return False
         End If
