@@ -238,7 +238,9 @@ Partial Public Class frmRundspReport
         ds = GetDataSet(str, "DTImage", "" & option_ID)
 
         Dim rpt As New CRRundspReport
-        rpt.SetDataSource(ds)
+        If ds IsNot Nothing Then
+            rpt.SetDataSource(ds)
+        End If
         rpt.PrintOptions.PaperSize = PaperSize.PaperA4
 
         document = rpt
