@@ -649,7 +649,7 @@ Partial Public Class Form1
             Next
             oleDbReader.Close()
         Else
-
+            oleDbReader.Close()
         End If
 
     End Sub

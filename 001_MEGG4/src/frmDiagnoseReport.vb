@@ -75,6 +75,7 @@ Public Class frmDiagnoseReport
             tbDoctor_Name.Text = doctor_name
             tbOption_Date.Text = option_date
         End If
+        oleDbReader.Close()
         '将MATLAB数字滤波的标记字读出来
         '获取硬件滤波参数
         Try
@@ -399,6 +400,7 @@ Public Class frmDiagnoseReport
             oleDbReader.Close()
             Exit Sub
         End If
+        oleDbReader.Close()
         strSql = "insert into DiagnoseReport(操作编号,病人编号,病人姓名,医生姓名,诊断日期,诊断结果,医生建议) values('" &
             Replace(tbOption_ID.Text, "'", "''") & "','" & Replace(tbP_ID.Text, "'", "''") & "','" & Replace(tbP_Name.Text, "'", "''") & "','" &
             Replace(tbDoctor_Name.Text, "'", "''") & "','" & Replace(tbOption_Date.Text, "'", "''") &
@@ -413,6 +415,7 @@ Public Class frmDiagnoseReport
                 ' for a study already marked 是 gives no message even though the insert succeeded.
                 If oleDbReader.GetValue(8) = "否" Then
                     strSql = "update study set 分析='是' where 操作编号='" + oleDbReader.GetValue(1) + "'"
+                    oleDbReader.Close()
                     intResult = instclsPublic.DataExecuteNonQuery(oleDbConnection1, strSql)
 
                     If intResult >= 1 Then
@@ -421,6 +424,7 @@ Public Class frmDiagnoseReport
 
                 End If
             End If
+            oleDbReader.Close()
         Else
             MsgBox("数据保存失败！")
         End If

@@ -388,6 +388,7 @@ Public Class frmPatient
             MessageBox.Show("该病人信息已经做过检测,不允许删除!", "信息提示", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Return
         Else
+            oleDbReader.Close()
             If MessageBox.Show("您要删除该条信息吗？删除后无法恢复!", "信息提示", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = System.Windows.Forms.DialogResult.No Then
                 Return
             End If
