@@ -83,6 +83,8 @@ Public Class MainWindowTests
         UiDriver.OnForm("frmPatientSearch") =
             Sub(f)
                 Dim s = CType(f, frmPatientSearch)
+                s.cmbWord.Text = "病人名称"
+                s.btnCheck.PerformClick()
                 offered = String.Join(",", s.dgPatient.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value).OrderBy(Function(v) v))
                 s.dgPatient.CurrentCell = s.dgPatient(0, s.dgPatient.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(0).Value = "P002").Index)
                 Raise(s.dgPatient, "OnDoubleClick", EventArgs.Empty)

@@ -63,8 +63,10 @@ Public Class MergeToolTests
             UiDriver.Files.Enqueue(before) : f.Button1.PerformClick()
             UiDriver.Files.Enqueue(other) : f.Button2.PerformClick()
             UiDriver.Files.Enqueue(merged) : f.Button3.PerformClick()
+            UiDriver.Files.Clear() : UiDriver.Files.Enqueue(foreign) : f.Button1.PerformClick()
+            Assert.False(f.Button3.Enabled)
         End Using
-        Assert.Equal({"不是迈达数据!", "文件打开失败", "餐前餐后数据可能不是同一个患者，请确认！"}, UiDriver.Messages.ToArray())
+        Assert.Equal({"不是迈达数据!", "文件打开失败", "餐前餐后数据可能不是同一个患者，请确认！", "不是迈达数据!", "文件打开失败"}, UiDriver.Messages.ToArray())
         Assert.False(File.Exists(merged))
     End Sub
 End Class

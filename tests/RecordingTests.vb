@@ -114,6 +114,9 @@ Public Class RecordingTests
         Dim stopAt As New Timer With {.Interval = 126000}
         AddHandler stopAt.Tick, Sub()
                                     stopAt.Stop()
+                                    UiDriver.MessageAnswer = DialogResult.No
+                                    acq.Close()
+                                    UiDriver.MessageAnswer = DialogResult.Yes
                                     acq.tspbtnStop.PerformClick()
                                     acq.Close()
                                 End Sub
@@ -125,7 +128,7 @@ Public Class RecordingTests
 
         ' Answered at once, the warning comes again on the next ticks of its second.
         Assert.Equal({"餐前采集完成，请进餐后再按确定，开始餐后采集！如需现在暂停采集，请按取消", "通道[4]波形异常，请检查电极片是否脱离",
-                      "确定要停止当前采集吗？", "采集完成！"}, UiDriver.Messages.Distinct().ToArray())
+                      "正在采集数据，确定退出吗！", "确定要停止当前采集吗？", "采集完成！"}, UiDriver.Messages.Distinct().ToArray())
         ' The last page drawn shows each channel's pen in its row.
         Dim rowHeight = (iWave_high - 30) \ 4
         Dim pens = {Color.Blue, Color.Green, Color.Magenta, Color.Brown}

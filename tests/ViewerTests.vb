@@ -87,11 +87,12 @@ Public Class ViewerTests
         UiDriver.Pump(200)
     End Sub
 
-    ''' <summary>Drags a selection from x1 to x2 with 选择波形 and picks it for the context menu.</summary>
-    Private Shared Sub SelectRegion(ByVal v As frmAcquisition, ByVal x1 As Integer, ByVal x2 As Integer)
+    ''' <summary>Drags a selection from x1 (through via, when given) to x2 with 选择波形 and picks it for the context menu.</summary>
+    Private Shared Sub SelectRegion(ByVal v As frmAcquisition, ByVal x1 As Integer, ByVal x2 As Integer, Optional ByVal via As Integer = -1)
         v.tspbtnSelect.PerformClick()
         Mouse(v, "OnMouseMove", MouseButtons.None, x1, 100)
         Mouse(v, "OnMouseDown", MouseButtons.Left, x1, 100)
+        If via >= 0 Then Mouse(v, "OnMouseMove", MouseButtons.Left, via, 100)
         Mouse(v, "OnMouseMove", MouseButtons.Left, x2, 100)
         Mouse(v, "OnMouseUp", MouseButtons.Left, x2, 100)
         Mouse(v, "OnMouseDown", MouseButtons.Left, (x1 + x2) \ 2, 100)
@@ -208,8 +209,9 @@ Public Class ViewerTests
         Dim first, last As Integer
         Browse(id, Sub(v)
                        v.NumericX.Value = 3000
-                       SelectRegion(v, 200, 1000)
+                       SelectRegion(v, 200, 1000, via:=100)
                        first = DeleteSingalStartPosition : last = DeleteSingalEndPosition
+                       Assert.Equal(DeleteSingalStartPositionCopy, first)
                        UiDriver.Files.Enqueue(exported)
                        v.数据导出ToolStripMenuItem2.PerformClick()
                    End Sub)
