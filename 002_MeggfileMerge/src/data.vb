@@ -190,8 +190,6 @@ Public Class data
                 m_dblWh = br.ReadSingle
                 m_dblWl = br.ReadSingle
             End If
-            br.Close()
-            stm.Close()
             Return True
             Finally
                 br.Close()
