@@ -168,11 +168,6 @@ Public Class frmSetReportParameter
         ' Opens the file read-only and closes it once loading returns.
         Dim fileStream As Stream = New FileStream(filePath, FileMode.Open, FileAccess.Read)
         Dim img As Image = LoadImageFromStream(fileStream)
-        If img IsNot Nothing Then
-            Dim copy As Image = New Bitmap(img)
-            img.Dispose()
-            img = copy
-        End If
         fileStream.Close()
         fileStream.Dispose()
 
@@ -261,8 +256,7 @@ Public Class frmSetReportParameter
                     If loaded Is Nothing Then
                         MessageBox.Show("无法打开文件:" + openFileDialog.FileName)
                     Else
-                        picSign.BackgroundImage = New Bitmap(loaded)
-                        loaded.Dispose()
+                        picSign.BackgroundImage = loaded
                     End If
                 End If
             Catch ex As Exception
@@ -282,7 +276,10 @@ Public Class frmSetReportParameter
     Public Function LoadImageFromStream(ByVal stream As System.IO.Stream) As System.Drawing.Image
         Dim image As System.Drawing.Image = Nothing
         Try
-            image = System.Drawing.Image.FromStream(stream)
+            ' A copy, so the image does not depend on the stream, which the callers close.
+            Using loaded As System.Drawing.Image = System.Drawing.Image.FromStream(stream)
+                image = New Bitmap(loaded)
+            End Using
         Catch ex As Exception
             Console.WriteLine("Error loading image: " + ex.Message)
         End Try
