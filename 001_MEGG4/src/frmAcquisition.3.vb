@@ -157,7 +157,7 @@ Partial Public Class frmAcquisition
                                         For x As Integer = 0 To getBuffer(6) \ 8 - 1
                                             Try
                                                 If tmpCount >= tmpData.GetLength(1) Then
-                                                    ReDim Preserve tmpData(tmpData.GetUpperBound(0), Math.Max(2 * numpoints, 2 * tmpData.GetLength(1)))
+                                                    ReDim Preserve tmpData(tmpData.GetUpperBound(0), 2 * tmpData.GetLength(1))
                                                 End If
                                                 ' Each sample is 8 bytes: two big-endian bytes per
                                                 ' channel for four channels, offset by 32768. Bytes
