@@ -647,10 +647,8 @@ Partial Public Class Form1
             For k = 0 To ncolumn - 1
                 cmb.Items.Add(oleDbReader.GetName(k).ToString)
             Next
-            oleDbReader.Close()
-        Else
-            oleDbReader.Close()
         End If
+        oleDbReader.Close()
 
     End Sub
 

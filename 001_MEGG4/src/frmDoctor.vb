@@ -27,10 +27,8 @@ Public Class frmDoctor
             For i As Integer = 0 To ncolumn - 1
                 cmb.Items.Add(oleDbReader.GetName(i).ToString)
             Next
-            oleDbReader.Close()
-        Else
-            oleDbReader.Close()
         End If
+        oleDbReader.Close()
     End Sub
 
     ''' <summary>
