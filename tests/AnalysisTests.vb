@@ -185,20 +185,33 @@ Public Class AnalysisTests
                       For i = 1000 To 2999 : sum += pSignal(ch, i) ^ 2 : Next
                       Return Math.Sqrt(sum / 2000)
                   End Function
-        Dim before, after As Double
+        Dim before, after As Double, kept As Boolean
         Try
             View(Sines({3, 60, 3, 3}, {3, 60, 3, 3}, 3000, 3000), 3000, Sub(viewer)
                                                                               viewer.滤波ToolStripMenuItem.PerformClick()
                                                                               before = rms(1)
                                                                               InDialog(viewer.参数设置ToolStripMenuItem, "frmFIRParameter", Sub(f)
                                                                                                                                    Dim d = CType(f, frmFIRParameter)
+                                                                                                                                   ' Refused values leave the settings as they are.
+                                                                                                                                   Dim avg = iAverageMin, meal = BeforeEat, order = m_nFilterOrder, ch5 = d.Ch5.Checked, time = d.txtStartTime.Text
+                                                                                                                                   d.txtAverageMin.Text = "60"
+                                                                                                                                   d.btnOK.PerformClick()
+                                                                                                                                   d.txtAverageMin.Text = avg.ToString()
                                                                                                                                    d.txtFirOrder.Text = "40"
+                                                                                                                                   d.Ch5.Checked = True
+                                                                                                                                   d.txtStartTime.Text = "5"
+                                                                                                                                   d.btnOK.PerformClick()
+                                                                                                                                   kept = iAverageMin = avg AndAlso BeforeEat.brun = meal.brun AndAlso BeforeEat.bacquisition = meal.bacquisition AndAlso m_nFilterOrder = order
+                                                                                                                                   d.Ch5.Checked = ch5
+                                                                                                                                   d.txtStartTime.Text = time
                                                                                                                                    d.txtWl.Text = "2"
                                                                                                                                    d.btnOK.PerformClick()
                                                                                                                                End Sub)
                                                                               after = rms(1)
                                                                           End Sub)
             Assert.Equal({"1", "3", "40", "2", "0.5"}, File.ReadAllLines(Path.Combine(ini, "FirParameter")))
+            Assert.Equal({"最小绝对平均值不能大于50", "餐前采集时间要大于10分钟,请重新输入！"}, UiDriver.Messages.Where(Function(m) m.Contains("不能大于") OrElse m.Contains("大于10分钟")).ToArray())
+            Assert.True(kept, "the refused minimum average, meal time and filter order are not kept")
             Assert.True(before < 10, "1 Hz is filtered out below 0.2 Hz: " & before)
             Assert.True(after > 60, "1 Hz passes below 2 Hz: " & after)
         Finally

@@ -72,9 +72,12 @@ Public Class PatientTests
             p.txtAge.Text = "18"
             p.cmbMariage.Text = "已婚"
             p.btnSave.PerformClick()
+            Fill(p, "P001", "张三", "男", "")
+            p.txtAge.Text = "200"
+            p.btnSave.PerformClick()
             UiDriver.Pump(200)
         End Using
-        Assert.Equal({"带*号的项必须填写项，请输入", "请输入有效的出生年月日期格式", "当前年龄未达到法定已婚年龄，请重新选择婚姻状况"}, UiDriver.Messages.ToArray())
+        Assert.Equal({"带*号的项必须填写项，请输入", "请输入有效的出生年月日期格式", "当前年龄未达到法定已婚年龄，请重新选择婚姻状况", "您输入出生年月日或年龄超过150岁或小于0岁"}, UiDriver.Messages.ToArray())
         Assert.Equal(0, TestDb.Rows("select * from patient").Count)
     End Sub
 
@@ -89,6 +92,23 @@ Public Class PatientTests
         End Using
         Assert.Equal({"该病人编号已经存在,请重新输入!"}, UiDriver.Messages.ToArray())
         Assert.Equal("张三", TestDb.Rows("select 病人名称 from patient").Cast(Of DataRow).Single()(0))
+
+        ' A report title with this marker numbers new patients: year, month, row count + 1. A
+        ' deleted patient makes the number clash, and the next one is taken on saving again.
+        Dim month = DateTime.Now.ToString("yyMM")
+        TestDb.AddPatient(month & "000003", "赵六")
+        ReportTitelValue = "selrodor"
+        Using p As New frmPatient()
+            p.Show()
+            p.btnAdd.PerformClick()
+            p.txtName.Text = "李四"
+            p.cmbGender.Text = "女"
+            p.btnSave.PerformClick()
+            p.btnSave.PerformClick()
+            UiDriver.Pump(200)
+        End Using
+        Assert.Equal("该病人编号已经存在,已自动生成，请重新保存!", UiDriver.Messages.Last())
+        Assert.Equal("李四", TestDb.Rows("select 病人名称 from patient where 病人编号=?", month & "000004").Cast(Of DataRow).Single()(0))
     End Sub
 
     <Fact>

@@ -198,6 +198,9 @@ Public Class RecordingTests
 
         result.TabControl1.SelectedIndex = 1
         result.CheckBox5.Checked = True
+        result.tbStandardFreq.Text = "abc"
+        result.Button1.PerformClick()
+        result.tbStandardFreq.Text = "3.0"
         result.Button1.PerformClick()
         Assert.Equal("第1道合格；" & vbLf & "第2道合格；" & vbLf & "第3道主频不合格；" & vbLf & "第4道主频不合格", Frequency_result)
         Assert.Contains("第4道主频不合格", result.rtbConclusion_cpm.Text)
@@ -205,7 +208,7 @@ Public Class RecordingTests
         Dim txt = Path.Combine(Path.GetTempPath(), "selftest-" & Guid.NewGuid().ToString("N") & ".txt")
         UiDriver.Files.Enqueue(txt)
         result.SignalOutput.PerformClick()
-        Assert.Equal({"硬件诊断数据导出成功！"}, UiDriver.Messages.ToArray())
+        Assert.Equal({"标准频率必须大于零！", "硬件诊断数据导出成功！"}, UiDriver.Messages.ToArray())
         Dim lines = File.ReadAllLines(txt)
         Assert.Equal(r_DisplayDataIndex, lines.Length)
         Assert.Equal(pSignal(2, 5).ToString(), lines(5).Split(ControlChars.Tab)(2))

@@ -318,6 +318,25 @@ Public Class ReportTests
         Assert.Equal({"王小丽", "餐后胃电节律正常", "复查"}, row.ItemArray.Select(Function(o) o.ToString()).ToArray())
         Assert.Contains("诊断结果 = 餐后胃电节律正常", printed)
         Assert.Equal("是", TestDb.Rows("select 分析 from study")(0)(0))
+
+        ' With channels 2 and 4 cleared in 系统设置, as the start reads them for this older
+        ' recording, their before-meal peaks stay 0.
+        Dim df As DataRow = Nothing
+        Try
+            InViewer(Sub(v)
+                         bChannelSelectedSample = {True, False, True, False}
+                         AfterShown("frmDiagnoseReport", Sub(f)
+                                                             df = CType(CType(f, frmDiagnoseReport).DataGridView1.DataSource, DataTable).Select("参数名称='DF'")(0)
+                                                             f.Close()
+                                                         End Sub)
+                         v.编辑报告团ToolStripMenuItem.PerformClick()
+                         UiDriver.Pump(1500)
+                     End Sub)
+        Finally
+            bChannelSelectedSample = {True, True, True, True}
+        End Try
+        Assert.Equal({"0", "0"}, {df("2通道餐前"), df("4通道餐前")})
+        Assert.NotEqual("0", df("1通道餐前"))
     End Sub
 
     <Fact>
@@ -436,6 +455,9 @@ Public Class ReportTests
                      Next
                      UiDriver.Files.Enqueue(shot)
                      v.ToolStripButton1.PerformClick()
+                     ' A place where no file can be written: the export says so.
+                     UiDriver.Files.Enqueue("/proc/raw.xls")
+                     v.原始信号导出至文本ToolStripMenuItem.PerformClick()
                      CloseOpen(".xls")
                  End Sub)
         Finally
@@ -470,6 +492,7 @@ Public Class ReportTests
         Next
         Assert.NotEqual(study.Samples(0, 2999), CSng(filtered(2999).Split(ControlChars.Tab)(0)))
         Assert.NotEqual("0", filtered(2999).Split(ControlChars.Tab)(0))
+        Assert.Single(UiDriver.Messages.Where(Function(m) m.Contains("/proc/raw.xls")))
     End Sub
 
     <Fact>

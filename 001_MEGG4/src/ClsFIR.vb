@@ -163,7 +163,7 @@ Public Class clsFIR
                 im = CSng(im + m_pFir(n) * Math.Sin(myWc * n * i))
             Next
             ' A zero magnitude gives negative infinity.
-            pAR(i) = CSng(10 * Math.Log10(Math.Sqrt(real * real + im * im)))
+            pAR(i) = CSng(20 * Math.Log10(Math.Sqrt(real * real + im * im)))
         Next
     End Sub
 

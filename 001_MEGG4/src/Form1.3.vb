@@ -169,7 +169,9 @@ Partial Public Class Form1
             oleDbReader = instclsPublic.DataReader(oleDbConnection1, strSql)
             If oleDbReader.Read = True Then
                 MsgBox("AnalyseData表已存在！")
+                oleDbReader.Close()
             Else
+                oleDbReader.Close()
                 ' 操作编号 is the 30-character primary key. The other columns follow one pattern: each
                 ' prefix has B1 to B4 and A1 to A4, then RP1 to RP4, all char(10).
                 strTablename = "Create   Table   AnalyseData (操作编号  CHARACTER(30)  PRIMARY KEY,NormalB1 char(10),NormalA1 char(10),NormalB2 char(10),NormalA2 char(10),NormalB3 char(10),NormalA3 char(10),NormalB4 char(10),NormalA4 char(10),BradyB1 char(10),BradyA1 char(10),BradyB2 char(10),BradyA2 char(10),BradyB3 char(10),BradyA3 char(10),BradyB4 char(10),BradyA4 char(10),TahcyB1 char(10),TahcyA1 char(10),TahcyB2 char(10),TahcyA2 char(10),TahcyB3 char(10),TahcyA3 char(10),TahcyB4 char(10),TahcyA4 char(10),ArrhythmiaB1 char(10),ArrhythmiaA1 char(10),ArrhythmiaB2 char(10),ArrhythmiaA2 char(10),ArrhythmiaB3 char(10),ArrhythmiaA3 char(10),ArrhythmiaB4 char(10),ArrhythmiaA4 char(10),ICFB1 char(10),ICFA1 char(10),ICFB2 char(10),ICFA2 char(10),ICFB3 char(10),ICFA3 char(10),ICFB4 char(10),ICFA4 char(10),ICPB1 char(10),ICPA1 char(10),ICPB2 char(10),ICPA2 char(10),ICPB3 char(10),ICPA3 char(10),ICPB4 char(10),ICPA4 char(10),SDFB1 char(10),SDFA1 char(10),SDFB2 char(10),SDFA2 char(10),SDFB3 char(10),SDFA3 char(10),SDFB4 char(10),SDFA4 char(10),SDPB1 char(10),SDPA1 char(10),SDPB2 char(10),SDPA2 char(10),SDPB3 char(10),SDPA3 char(10),SDPB4 char(10),SDPA4 char(10),DFB1 char(10),DFA1 char(10),DFB2 char(10),DFA2 char(10),DFB3 char(10),DFA3 char(10),DFB4 char(10),DFA4 char(10),DPB1 char(10),DPA1 char(10),DPB2 char(10),DPA2 char(10),DPB3 char(10),DPA3 char(10),DPB4 char(10),DPA4 char(10),RP1 char(10),RP2 char(10),RP3 char(10),RP4 char(10))"
@@ -233,8 +235,13 @@ Partial Public Class Form1
         If File.Exists(ssCommandValue.Replace("""", "")) Then
             ' Quotes are stripped, so a quoted path with spaces becomes a plain file path.
             ssCommandValue = ssCommandValue.Replace("""", "")
-            Dim View_datgaPath1 As System.IO.Stream
-            View_datgaPath1 = New FileStream(ssCommandValue, FileMode.Open)
+            Dim View_datgaPath1 As System.IO.Stream = Nothing
+            ' A file that can't be opened (locked or read-only) is reported, and the start goes on.
+            Try
+                View_datgaPath1 = New FileStream(ssCommandValue, FileMode.Open)
+            Catch ex As Exception
+                MsgBox(ex.Message.ToString)
+            End Try
 
             If Not View_datgaPath1 Is Nothing Then
                 ' This stream goes to View_dataPath and is not closed in this method. The Open

@@ -87,7 +87,7 @@ Public Class clsPublic
         Return returnTime
     End Function
     Public Function Standard_deviation(ByVal data_array() As Single, ByVal d_len As Integer) As Single
-        Dim data_value As Integer = 0
+        Dim data_value As Single = 0
         Dim i As Integer = 0
         Dim avg_data As Single = 0
         For i = 0 To d_len - 1
@@ -1061,9 +1061,11 @@ Public Class clsPublic
 
                     For i = 0 To r_DisplayDataIndex - 1
                         For j = 0 To 3
-                            bw.Write(r_DisplayData(j, i))
+                            r_DisplayData(j, i) = br.ReadSingle
                         Next
                     Next
+                    br.Close()
+                    Return True
                 Else
                     Return False
                 End If

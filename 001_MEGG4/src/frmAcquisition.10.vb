@@ -60,6 +60,7 @@ Partial Public Class frmAcquisition
                 ' visible Excel instance so the user sees the saved file.
                 oBooks.SaveAs(sa.FileName, AccessMode:=Excel.XlSaveAsAccessMode.xlExclusive)
                 oBooks.Close()
+                oExcel.Quit()
                 Try
                     oExcel = New Excel.Application
                     oExcel.Visible = True
@@ -69,9 +70,12 @@ Partial Public Class frmAcquisition
                     MsgBox(ex.Message.ToString)
                 End Try
             Catch ex As Exception
+                MsgBox(ex.Message.ToString)
                 oBooks.Close()
+                oExcel.Quit()
             End Try
         Else
+            oExcel.Quit()
         End If
     End Sub
 
@@ -320,6 +324,7 @@ Partial Public Class frmAcquisition
                     oleDbReader.Close()
                     Exit Function
                 End If
+                oleDbReader.Close()
                 Dim strdate As String = ""
                 strdate = DateTime.Now.ToString("yyyy-MM-dd")
                 SqlText = "insert into study (病人编号,操作编号,操作类型,数据路径,医生,操作者,日期,分析,打印) values('temp-" + QuoteSqlText(r_ID) + "','" + QuoteSqlText(OptionID) + "','胃电图检测','" + "TEMP\" + QuoteSqlText(OpenEggFileName) + "','" + QuoteSqlText(Form1.cbdoctorName.Text) + "','" + QuoteSqlText(Form1.cboptionName.Text) + "','" + strdate + "','否','否')"

@@ -499,6 +499,7 @@ Partial Public Class frmAcquisition
                 oBook.SaveAs(saveFileDialog1.FileName, , , , , , Excel.XlSaveAsAccessMode.xlExclusive)
                 '关闭book
                 oBook.Close()
+                oExcel.Quit()
                 Try
                     oExcel = New Excel.Application
                     oExcel.Visible = True
@@ -509,8 +510,10 @@ Partial Public Class frmAcquisition
 
                 End Try
             Catch ne As Exception
-                ' If saving fails the workbook is closed without reopening.
+                ' If saving fails the error is shown and the workbook is closed without reopening.
+                MsgBox(ne.Message.ToString)
                 oBook.Close()
+                oExcel.Quit()
             End Try
 
         Else

@@ -516,7 +516,7 @@ Public Class frmDiagnoseReport
 
 
             '求得最大cpm及其下标
-            For k = 5 To fds.Length - 1
+            For k = 5 To If(bChannelSelectedSample(0), fds.Length, 0) - 1
                 If fds(k) > dblMaxCpm Then
                     dblMaxCpm = fds(k)
                     iMaxCpmIndex = k
@@ -547,12 +547,12 @@ Public Class frmDiagnoseReport
                 End Select
             Next
 
-            ' Apoint comes from the after-meal axis but also indexes fs and fds..fds4, so the
-            ' before-meal spectra must have at least as many points.
+            ' Apoint comes from the after-meal axis but also indexes fs and the fds..fds4 of the
+            ' selected channels, so the before-meal spectra must have at least as many points.
             Dim Apoint = Afs.Length
 
-            ' The peaks start at 0, so a channel with no positive power in the 1–5 cpm band keeps
-            ' 0 for both power and frequency.
+            ' The peaks start at 0, so a channel with no positive power in the 1–5 cpm band, or a
+            ' channel not selected for sampling before the meal, keeps 0 for both power and frequency.
             BeforeEat_cpm(0) = 0 : BeforeEat_cpm(1) = 0 : BeforeEat_cpm(2) = 0 : BeforeEat_cpm(3) = 0
             BeforeEat_ds(0) = 0 : BeforeEat_ds(1) = 0 : BeforeEat_ds(2) = 0 : BeforeEat_ds(3) = 0
             AfterEat_cpm(0) = 0 : AfterEat_cpm(1) = 0 : AfterEat_cpm(2) = 0 : AfterEat_cpm(3) = 0
@@ -566,23 +566,23 @@ Public Class frmDiagnoseReport
                 ' keeps the lower-frequency bin.
                 If fs(k) * 60 >= 1 And fs(k) * 60 <= 5 Then
                     '1通道
-                    If BeforeEat_ds(0) < fds(k) Then
+                    If bChannelSelectedSample(0) AndAlso BeforeEat_ds(0) < fds(k) Then
                         BeforeEat_ds(0) = fds(k)
                         BeforeEat_cpm(0) = fs(k) * 60 '周期转成cpm
 
                     End If
                     '2通道
-                    If BeforeEat_ds(1) < fds2(k) Then
+                    If bChannelSelectedSample(1) AndAlso BeforeEat_ds(1) < fds2(k) Then
                         BeforeEat_ds(1) = fds2(k)
                         BeforeEat_cpm(1) = fs(k) * 60
 
                     End If
-                    If BeforeEat_ds(2) < fds3(k) Then
+                    If bChannelSelectedSample(2) AndAlso BeforeEat_ds(2) < fds3(k) Then
                         BeforeEat_ds(2) = fds3(k)
                         BeforeEat_cpm(2) = fs(k) * 60
 
                     End If
-                    If BeforeEat_ds(3) < fds4(k) Then
+                    If bChannelSelectedSample(3) AndAlso BeforeEat_ds(3) < fds4(k) Then
                         BeforeEat_ds(3) = fds4(k)
                         BeforeEat_cpm(3) = fs(k) * 60
 

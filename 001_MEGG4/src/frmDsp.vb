@@ -734,8 +734,8 @@ Public Class frmDsp
     End Sub
 
     ''' <summary>
-    ''' Sums bins 0 to 50 of each channel's before and after spectra. All eight arrays must be
-    ''' filled and hold at least 51 values.
+    ''' Sums bins 0 to 50 of each channel's before and after spectra. A channel whose spectra are
+    ''' missing (not selected or not analysed) gives 0; filled arrays hold at least 51 values.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim m_alfa, m_beta As Single()
@@ -745,25 +745,25 @@ Public Class frmDsp
         For j As Integer = 0 To 3
             m_alfa(j) = 0
             m_beta(j) = 0
-            If j = 0 Then
+            If j = 0 AndAlso fds IsNot Nothing AndAlso fds_after IsNot Nothing Then
                 For i As Integer = 0 To 50
                     m_alfa(j) += fds(i)   '后置食前
                     m_beta(j) += fds_after(i)
                 Next i
             End If
-            If j = 1 Then
+            If j = 1 AndAlso fds2 IsNot Nothing AndAlso fds2_after IsNot Nothing Then
                 For i As Integer = 0 To 50
                     m_alfa(j) += fds2(i)
                     m_beta(j) += fds2_after(i)
                 Next i
             End If
-            If j = 2 Then
+            If j = 2 AndAlso fds3 IsNot Nothing AndAlso fds3_after IsNot Nothing Then
                 For i As Integer = 0 To 50
                     m_alfa(j) += fds3(i)
                     m_beta(j) += fds3_after(i)
                 Next i
             End If
-            If j = 3 Then
+            If j = 3 AndAlso fds4 IsNot Nothing AndAlso fds4_after IsNot Nothing Then
                 For i As Integer = 0 To 50
                     m_alfa(j) += fds4(i)
                     m_beta(j) += fds4_after(i)

@@ -94,22 +94,13 @@ Public Class frmFIRParameter
             ' txtWh is read even while disabled for low-pass, so it must still hold a number.
             sngWl = txtWl.Text
             sngWh = txtWh.Text
-            ' iAverageMin is assigned before its limit check, so a rejected value stays in the
+            ' iAverageMin is assigned after its limit check, so a rejected value never reaches the
             ' shared variable. Any value up to 50 passes, including zero and negatives.
-            iAverageMin = txtAverageMin.Text
-            If (iAverageMin > 50) Then
+            If (CInt(txtAverageMin.Text) > 50) Then
                 MsgBox("最小绝对平均值不能大于50")
                 Exit Sub
             End If
-
-            'Save
-            m_nFilterOrder = intOrder
-            ' The filter values are stored before the channel and time checks, so a later Exit Sub
-            ' leaves them changed while the files keep the old values.
-            m_nWindowType = firwindow
-            m_nFilterType = firtype
-            m_dblWh = sngWh
-            m_dblWl = sngWl
+            iAverageMin = txtAverageMin.Text
 
             'Save
             intChannelNumber = 0
@@ -147,14 +138,14 @@ Public Class frmFIRParameter
             ChannelNumber = intChannelNumber
 
             If Ch5.Checked Then
-                BeforeEat.brun = True
-                BeforeEat.bacquisition = txtStartTime.Text
                 ' Exactly 10 minutes passes. Below that the method returns before any file is
-                ' written, with brun already set to True.
-                If (BeforeEat.bacquisition < 10) Then
+                ' written, and brun and the time keep their values.
+                If (CInt(txtStartTime.Text) < 10) Then
                     MsgBox("餐前采集时间要大于10分钟,请重新输入！")
                     Exit Sub
                 End If
+                BeforeEat.brun = True
+                BeforeEat.bacquisition = txtStartTime.Text
             Else
                 BeforeEat.brun = False
                 ' An unchecked phase always saves 30, whatever its text box holds.
@@ -162,16 +153,25 @@ Public Class frmFIRParameter
             End If
 
             If Ch6.Checked Then
-                AfterEat.brun = True
-                AfterEat.bacquisition = txtEndTime.Text
-                If (AfterEat.bacquisition < 10) Then
+                If (CInt(txtEndTime.Text) < 10) Then
                     MsgBox("餐后采集时间要大于10分钟,请重新输入！")
                     Exit Sub
                 End If
+                AfterEat.brun = True
+                AfterEat.bacquisition = txtEndTime.Text
             Else
                 AfterEat.brun = False
                 AfterEat.bacquisition = 30
             End If
+
+            'Save
+            m_nFilterOrder = intOrder
+            ' The filter values are stored after the channel and time checks, so an Exit Sub there
+            ' leaves them as the files hold them.
+            m_nWindowType = firwindow
+            m_nFilterType = firtype
+            m_dblWh = sngWh
+            m_dblWl = sngWl
 
             ' If the MedIni folder is missing, file creation throws and the Catch handles it.
             If IO.File.Exists(Application.StartupPath & "/MedIni/FirParameter") = True Then

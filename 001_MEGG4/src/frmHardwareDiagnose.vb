@@ -126,8 +126,13 @@ Public Class frmHardwareDiagnose
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim AmpValidity(3) As Single
-        ' Text that is not a number throws here, before the old conclusion is cleared.
-        StandardFreq = tbStandardFreq.Text
+        ' Text that is not a number is refused here, before the old conclusion is cleared.
+        Try
+            StandardFreq = tbStandardFreq.Text
+        Catch ex As Exception
+            MsgBox("标准频率必须大于零！")
+            Exit Sub
+        End Try
 
         '清空报告数据
         rtbConclusion_cpm.Text = ""

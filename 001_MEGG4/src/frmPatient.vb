@@ -302,7 +302,7 @@ Public Class frmPatient
                 MsgBox("您输入出生年月日或年龄非法")
                 Exit Sub
             End If
-            If CInt(txtAge.Text) < 0 And CInt(txtAge.Text) > 150 Then
+            If CInt(txtAge.Text) < 0 Or CInt(txtAge.Text) > 150 Then
                 MsgBox("您输入出生年月日或年龄超过150岁或小于0岁")
                 Exit Sub
             End If
@@ -330,8 +330,9 @@ Public Class frmPatient
             oleDbReader = instclsPublic.DataReader(oleDbConnection1, sqlstr)
             If (oleDbReader.Read()) Then
                 ' Under the same report title marker, the ID was generated rather than typed, so
-                ' the message says it was regenerated instead of asking for new input.
+                ' the next number is generated and the message asks only to save again.
                 If ReportTitelValue.IndexOf("selrodor") >= 0 Then
+                    txtID.Text = Format(Val(txtID.Text) + 1, "0000000000")
                     MessageBox.Show("该病人编号已经存在,已自动生成，请重新保存!", "信息提示", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Else
                     MessageBox.Show("该病人编号已经存在,请重新输入!", "信息提示", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -812,9 +813,10 @@ Public Class frmPatient
 
                             End With
                         Catch ex As Exception
-
+                            Throw
                         Finally
-                            ' The workbook and Excel are closed whether or not writing succeeded.
+                            ' The workbook and Excel are closed whether or not writing succeeded;
+                            ' an error goes on to the message below, in place of the success message.
                             m_objBook.Close()
                             m_objExcel.Quit()
                             frmHardProgressbar.ProgressBar1.Value = frmHardProgressbar.ProgressBar1.Maximum
