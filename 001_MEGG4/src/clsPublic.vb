@@ -1114,6 +1114,7 @@ Public Class clsPublic
 
 
                     bw.Write(doctor_advice)
+                    bw.Close()
                 End If
                 Return True
             End If
